@@ -1,0 +1,2118 @@
+using System;
+using System.Windows.Forms;
+using IO = System.IO;
+using Math = System.Math;
+using WritingNumber;
+using Microsoft.VisualBasic.CompilerServices;
+namespace Mathematician
+{
+    public partial class Form1 : Form
+    {
+        public Form1()
+        {
+            Load += Form1_Load;
+            e = new WNum();
+            pi = new WNum();
+            InitializeComponent();
+        }
+
+        public WNum lh;
+        public WNum rh;
+        public WNum ans;
+        public WNum e;
+        public WNum pi;
+        public int cd;
+        public int fp;
+        public int Mac;
+
+        #region "E"
+
+        private void calcE()
+        {
+            // Base and precision are made non-negative and written back, so the boxes show what is
+            // used. Non-numeric text throws FormatException.
+            cd = Math.Abs(int.Parse(TextBox3.Text));
+            TextBox3.Text = string.Format("{0}", cd);
+
+            fp = Math.Abs(int.Parse(TextBox4.Text));
+            TextBox4.Text = string.Format("{0}", fp);
+
+            Mac = int.Parse(TextBox5.Text);
+            var x = new WNum(lh.m_n, string.Format("{0}", Mac), fp);
+            var xx = WNum.EPSILON(fp, fp);
+            var c = new WNum(cd, "2", fp);
+            // The cached value is recomputed only when its integer part no longer matches 2 in the
+            // current base cd, or when its precision differs from fp; otherwise the earlier result
+            // is reused.
+            if (!(WNum.getInteger(e) == c) | !(e.m_fp == fp))
+                if (50 < fp)
+                {
+                    // Eの近似値
+                    e = WNum.calcE(x, xx, fp);
+                }
+                else
+                {
+                    // 小数点以下50桁で求めたEの近似値 2.71828...
+                    e = WNum.E50(fp);
+                }
+        }
+
+        #endregion
+
+        #region "PI"
+
+        private void calcPI()
+        {
+            // cd : Cardinal
+            cd = Math.Abs(int.Parse(TextBox3.Text));
+            TextBox3.Text = string.Format("{0}", cd);
+
+            // fp
+            fp = Math.Abs(int.Parse(TextBox4.Text));
+            TextBox4.Text = string.Format("{0}", fp);
+
+            var c = new WNum(cd, "3", fp);
+            // Same cache test as calcE, with integer part 3. Above 50 digits, pi is computed;
+            // otherwise the 50-digit stored value is used.
+            if (!(WNum.getInteger(pi) == c) | !(pi.m_fp == fp))
+                if (50 < fp)
+                {
+                    // πの近似値
+                    pi = WNum.calcPI(fp);
+                }
+                else
+                {
+                    // 小数点以下50桁で求めたπの近似値 3.14159...
+                    pi = WNum.PI50(fp);
+                }
+        }
+
+
+        /// <summary>
+        /// PI(πの値を tbx に代入)
+        /// </summary>
+        /// <param name="tbx">πを表示するテキストボックス</param>
+        private void SetPI(ref TextBox tbx)
+        {
+            // 計算用ボタンを押せなくする
+            Button1.Enabled = false;
+            Button2.Enabled = false;
+            Button3.Enabled = false;
+            Button4.Enabled = false;
+            Button5.Enabled = false;
+            Button6.Enabled = false;
+            Button7.Enabled = false;
+            Button8.Enabled = false;
+            Button9.Enabled = false;
+            Button10.Enabled = false;
+            Button11.Enabled = false;
+            Button12.Enabled = false;
+            Button13.Enabled = false;
+            Button14.Enabled = false;
+
+            tbx.Text = "Calculating...";
+            // Disabled buttons and the progress text are painted now, because the long calculation
+            // below blocks the UI thread.
+            Refresh();
+
+            /* fp,cd を最新の値に更新 */
+            int fpt = int.Parse(TextBox4.Text);
+
+            calcPI();
+            /* 計算結果を反映 */
+            tbx.Text = WNum.str(pi);
+
+            // 計算用ボタンを押せるようにする
+            Button1.Enabled = true;
+            Button2.Enabled = true;
+            Button3.Enabled = true;
+            Button4.Enabled = true;
+            Button5.Enabled = true;
+            Button6.Enabled = true;
+            Button7.Enabled = true;
+            Button8.Enabled = true;
+            Button9.Enabled = true;
+            Button10.Enabled = true;
+            Button11.Enabled = true;
+            Button12.Enabled = true;
+            Button13.Enabled = true;
+            Button14.Enabled = true;
+        }
+
+        #endregion
+
+        #region "Calc"
+
+        /// <summary>
+        /// Reads inputs, settings and the selected operation, then computes and shows the result.
+        /// It runs at load and on every radio change, so a radio being unchecked also triggers a
+        /// compute.
+        /// </summary>
+        private void Compute()
+        {
+            ans = new WNum();
+
+            /* fp,cd,Mac を最新の値に更新 */
+            fp = Math.Abs(int.Parse(TextBox4.Text));
+            TextBox4.Text = string.Format("{0}", fp);
+
+            {
+                int i; string s;
+                // A value copied from an imaginary answer carries the display marker; it is cut
+                // off before parsing so the real part can be reused as input.
+                i = TextBox1.Text.IndexOf("　ｉ　（虚数）");
+                if (i < 0)
+                    lh = new WNum(TextBox1.Text, fp, true);
+                else
+                {
+                    s = TextBox1.Text.Remove(i);
+                    lh = new WNum(s, fp, true);
+                }
+                i = TextBox2.Text.IndexOf("　ｉ　（虚数）");
+                if (i < 0)
+                    rh = new WNum(TextBox2.Text, fp, true);
+                else
+                {
+                    s = TextBox2.Text.Remove(i);
+                    rh = new WNum(s, fp, true);
+                }
+            }
+
+            cd = Math.Abs(int.Parse(TextBox3.Text));
+            TextBox3.Text = string.Format("{0}", cd);
+
+            Mac = int.Parse(TextBox5.Text);
+
+            // fp が小さい方を fp に合わせる
+            // (最後に文字列にする際にその部分で多くの桁のゴミが生成される可能性がある為)
+            if (fp < lh.m_fp)
+            {
+                fp = lh.m_fp;
+                TextBox4.Text = string.Format("{0}", fp);
+            }
+
+            if (fp < rh.m_fp)
+            {
+                fp = rh.m_fp;
+                TextBox4.Text = string.Format("{0}", fp);
+            }
+
+            var c = new WNum(10, string.Format("{0}", Mac), fp);
+            var z = new WNum(10, "0", fp);
+            // -100000 <= Mac = -1 <= 100000 など
+            // 形が変わってしまう対策
+
+            if (c < z)
+            {
+                c = -c;
+                TextBox5.Text = c.m_str;
+            }
+
+            var epsilon = WNum.EPSILON(fp, fp);
+
+            // Both operands are forced to the common precision before any operator runs.
+            lh.m_fp = fp;
+            rh.m_fp = fp;
+
+            // 計算用ボタンを押せなくする
+            Button1.Enabled = false;
+            Button2.Enabled = false;
+            Button3.Enabled = false;
+            Button4.Enabled = false;
+            Button5.Enabled = false;
+            Button6.Enabled = false;
+            Button7.Enabled = false;
+            Button8.Enabled = false;
+            Button9.Enabled = false;
+            Button10.Enabled = false;
+            Button11.Enabled = false;
+            Button12.Enabled = false;
+            Button13.Enabled = false;
+            Button14.Enabled = false;
+            Button15.Enabled = false;
+
+            TextBox6.Text = "Calculating...";
+            Refresh();
+
+            if (RadioButton1.Checked)
+            {
+                ans = lh + rh;
+            }
+            else if (RadioButton2.Checked)
+            {
+                ans = lh - rh;
+            }
+            else if (RadioButton3.Checked)
+                ans = lh * rh;
+            else if (RadioButton4.Checked)
+            {
+                ans = lh / rh;
+            }
+            else if (RadioButton5.Checked)
+                ans = lh % rh;
+            else if (RadioButton6.Checked)
+                ans = lh ^ rh;
+            else if (RadioButton7.Checked)
+            {
+                calcPI();
+                calcE();
+                ans = WNum.factorial(lh, c, epsilon, fp, pi, e);
+            }
+            else if (RadioButton8.Checked)
+                ans = WNum.calcLog(lh, c, epsilon, fp);
+            else if (RadioButton9.Checked)
+                ans = WNum.calcLogBase(lh, rh, c, epsilon, fp); // rh is Base
+            else if (RadioButton10.Checked)
+                ans = WNum.calcExp(lh, c, epsilon, fp);
+            else if (RadioButton11.Checked)
+            {
+                calcPI();
+                ans = WNum.calcSin(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton12.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCos(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton13.Checked)
+            {
+                calcPI();
+                ans = WNum.calcTan(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton14.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAsin(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton15.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcos(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton16.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAtan(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton17.Checked)
+            {
+                calcPI();
+                ans = WNum.calcSinh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton18.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCosh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton19.Checked)
+            {
+                calcPI();
+                ans = WNum.calcTanh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton20.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAsinh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton21.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcosh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton22.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAtanh(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton23.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCsc(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton24.Checked)
+            {
+                calcPI();
+                ans = WNum.calcSec(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton25.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCot(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton26.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcsc(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton27.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAsec(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton28.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcot(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton29.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCsch(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton30.Checked)
+            {
+                calcPI();
+                ans = WNum.calcSech(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton31.Checked)
+            {
+                calcPI();
+                ans = WNum.calcCoth(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton32.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcsch(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton33.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAsech(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton34.Checked)
+            {
+                calcPI();
+                ans = WNum.calcAcoth(lh, c, epsilon, fp, pi);
+            }
+            else if (RadioButton35.Checked)
+            {
+                // Decomposition and isPrime need at least 3 fractional digits, so fp is raised and
+                // both operands are renormalised to it before use.
+                if (fp < 3)
+                {
+                    fp = 3;
+
+                    lh.m_fp = fp;
+                    WNum.normalization(lh);
+                    rh.m_fp = fp;
+                    WNum.normalization(rh);
+
+                    TextBox4.Text = string.Format("{0}", fp);
+                }
+                WNum.Decomposition(lh, rh, ans);
+                // Decomposition writes its result back into rh, so the second input box is
+                // overwritten with it.
+                TextBox2.Text = WNum.strE(rh);
+            }
+            else if (RadioButton36.Checked)
+            {
+                if (fp < 3)
+                {
+                    fp = 3;
+
+                    lh.m_fp = fp;
+                    WNum.normalization(lh);
+                    rh.m_fp = fp;
+                    WNum.normalization(rh);
+
+                    TextBox4.Text = string.Format("{0}", fp);
+                }
+                bool b = WNum.isPrime(lh);
+                if (b)
+                    ans = new WNum(10, "1", fp);
+                else
+                    ans = new WNum(10, "0", fp);
+            }
+
+            // m_ef 0 is a normal result; 256 is shown as imaginary by appending the marker. Any
+            // other non-zero code leaves "Illegal Number!".
+            if (ans.m_ef == 0)
+            {
+                if (RadioButton36.Checked)
+                {
+                    if (ans == z)
+                        TextBox6.Text = "false (素数でない)";
+                    else
+                        TextBox6.Text = "true (素数である)";
+                }
+                else
+                {
+                    ans = WNum.cardinal(ans, cd);
+                    TextBox6.Text = WNum.strE(ans);
+                }
+            }
+            else
+            {
+                TextBox6.Text = "Illegal Number!";
+                if (ans.m_ef == 256)
+                {
+                    ans = WNum.cardinal(ans, cd);
+                    TextBox6.Text = WNum.strE(ans) + "　ｉ　（虚数）";
+                }
+            }
+
+            /* 計算用ボタンを押せるようにする */
+            Button1.Enabled = true;
+            Button2.Enabled = true;
+            Button3.Enabled = true;
+            Button4.Enabled = true;
+            Button5.Enabled = true;
+            Button6.Enabled = true;
+            Button7.Enabled = true;
+            Button8.Enabled = true;
+            Button9.Enabled = true;
+            Button10.Enabled = true;
+            Button11.Enabled = true;
+            Button12.Enabled = true;
+            Button13.Enabled = true;
+            Button14.Enabled = true;
+            Button15.Enabled = true;
+        }
+
+        #endregion
+
+        /// <summary>
+        /// Computes once at start-up so the result box matches the default inputs.
+        /// </summary>
+        private void Form1_Load(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+
+        /// <summary>
+        /// Calculate 計算実行
+        /// </summary>
+        private void Button1_Click(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        /// <summary>
+        /// Mem1(PI)
+        /// </summary>
+        private void Button2_Click(object sender, EventArgs e)
+        {
+            // The box is passed by ref so SetPI can write into it; the field is reassigned
+            // afterwards.
+            TextBox tbx = TextBox1;
+            SetPI(ref tbx);
+            TextBox1 = tbx;
+        }
+
+        /// <summary>
+        /// Mem2(PI)
+        /// </summary>
+        private void Button3_Click(object sender, EventArgs e)
+        {
+            TextBox tbx = TextBox2;
+            SetPI(ref tbx);
+            TextBox2 = tbx;
+        }
+
+        /// <summary>
+        /// Copy1(Ans)
+        /// </summary>
+        private void Button4_Click(object sender, EventArgs e)
+        {
+            TextBox1.Text = TextBox6.Text;
+        }
+
+        /// <summary>
+        /// Copy2(Ans)
+        /// </summary>
+        private void Button5_Click(object sender, EventArgs e)
+        {
+            TextBox2.Text = TextBox6.Text;
+        }
+
+        /// <summary>
+        /// Mem3(Ans)
+        /// </summary>
+        private void Button6_Click(object sender, EventArgs e)
+        {
+            TextBox7.Text = TextBox6.Text;
+        }
+
+        /// <summary>
+        /// Copy1 from Mem3
+        /// </summary>
+        private void Button7_Click(object sender, EventArgs e)
+        {
+            TextBox1.Text = TextBox7.Text;
+        }
+
+        /// <summary>
+        /// Copy2 from Mem3
+        /// </summary>
+        private void Button8_Click(object sender, EventArgs e)
+        {
+            TextBox2.Text = TextBox7.Text;
+        }
+
+        /// <summary>
+        /// Mem4(Ans)
+        /// </summary>
+        private void Button9_Click(object sender, EventArgs e)
+        {
+            TextBox8.Text = TextBox6.Text;
+        }
+
+        /// <summary>
+        /// Copy1 from Mem4
+        /// </summary>
+        private void Button10_Click(object sender, EventArgs e)
+        {
+            TextBox1.Text = TextBox8.Text;
+        }
+
+        /// <summary>
+        /// Copy2 from Mem4
+        /// </summary>
+        private void Button11_Click(object sender, EventArgs e)
+        {
+            TextBox2.Text = TextBox8.Text;
+        }
+
+        /// <summary>
+        /// Mem5(Ans)
+        /// </summary>
+        private void Button12_Click(object sender, EventArgs e)
+        {
+            TextBox9.Text = TextBox6.Text;
+        }
+
+        /// <summary>
+        /// Copy1 from Mem5
+        /// </summary>
+        private void Button13_Click(object sender, EventArgs e)
+        {
+            TextBox1.Text = TextBox9.Text;
+        }
+
+        /// <summary>
+        /// Copy2 from Mem5
+        /// </summary>
+        private void Button14_Click(object sender, EventArgs e)
+        {
+            TextBox2.Text = TextBox9.Text;
+        }
+
+        #region "ラジオボタン CheckedChanged"
+
+        private void RadioButton1_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton2_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton3_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton4_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton5_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton6_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton7_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton8_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton9_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton10_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton11_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton12_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton13_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton14_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton15_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton16_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton17_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton18_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton19_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton20_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton21_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton22_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton23_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton24_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton25_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton26_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton27_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton28_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton29_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton30_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton31_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton32_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton33_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton34_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton35_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        private void RadioButton36_CheckedChanged(object sender, EventArgs e)
+        {
+            Compute();
+        }
+
+        #endregion
+
+
+        /// <summary>
+        /// Writes a value table for the function pair whose radio is selected (the function or its
+        /// inverse), or a prime list, into a text file beside the project. It then shows ans from
+        /// the last Compute.
+        /// </summary>
+        private void Button15_Click(object sender, EventArgs e)
+        {
+            // 計算用ボタンを押せなくする
+            Button1.Enabled = false;
+            Button2.Enabled = false;
+            Button3.Enabled = false;
+            Button4.Enabled = false;
+            Button5.Enabled = false;
+            Button6.Enabled = false;
+            Button7.Enabled = false;
+            Button8.Enabled = false;
+            Button9.Enabled = false;
+            Button10.Enabled = false;
+            Button11.Enabled = false;
+            Button12.Enabled = false;
+            Button13.Enabled = false;
+            Button14.Enabled = false;
+            Button15.Enabled = false;
+
+            TextBox6.Text = "Calculating...";
+            Refresh();
+
+            var z1 = new WNum(10, "0", fp);
+            var o1 = new WNum(10, "1", fp);
+            var t1 = new WNum(10, "2", fp);
+            var tr1 = new WNum(10, "3", fp);
+            var tn1 = new WNum(10, "10", fp);
+            var hd1 = new WNum(10, "100", fp);
+            var m1 = new WNum(10, "1000000", fp);
+            var ttr1 = new WNum(10, "0", fp);
+            var tttr1 = new WNum(10, "0", fp);
+            var ts1 = new WNum(10, "0", fp);
+            var sn1 = new WNum(10, "30", fp);
+            var ee1 = new WNum(10, "18", fp);
+            var hte1 = new WNum(10, "180", fp);
+            var hx1 = new WNum(10, "180", fp);
+            var tr2 = new WNum(10, "3", fp);
+            var t2 = new WNum(10, "100000", fp);
+            var sn2 = new WNum(10, "0", fp);
+            var ee2 = new WNum(10, "0", fp);
+            var hte2 = new WNum(10, "0", fp);
+            var hx2 = new WNum(10, "0", fp);
+            var x_ttr1 = new WNum(10, "0", fp);
+            var y_ttr1 = new WNum(10, "0", fp);
+            var tta1 = new WNum(10, "0", fp);
+            var x_tta1 = new WNum(10, "0", fp);
+            // The Maclaurin term count for the table functions comes from the last Compute and is
+            // not reparsed from TextBox5 here.
+            var t_tta1 = new WNum(10, string.Format("{0}", Mac), fp);
+            if (t_tta1 < z1)
+            {
+                t_tta1 = -t_tta1;
+                TextBox5.Text = t_tta1.m_str;
+            }
+
+            var epsilon = WNum.EPSILON(fp, fp);
+
+
+
+            calcPI();
+
+
+
+            int i; string s;
+            i = TextBox1.Text.IndexOf("　ｉ　（虚数）");
+            if (i < 0)
+                lh = new WNum(TextBox1.Text, fp, true);
+            else
+            {
+                s = TextBox1.Text.Remove(i);
+                lh = new WNum(s, fp, true);
+            }
+
+
+            i = TextBox2.Text.IndexOf("　ｉ　（虚数）");
+            if (i < 0)
+                rh = new WNum(TextBox2.Text, fp, true);
+            else
+            {
+                s = TextBox2.Text.Remove(i);
+                rh = new WNum(s, fp, true);
+            }
+
+
+            // If either input is zero, both tables use defaults: degrees 0..180 in 10-degree
+            // steps, and X 0..30 in steps of 1. Otherwise lh is the step and rh is the multiplier
+            // or bound.
+            if (lh == z1 | rh == z1)
+            {
+                sn2 = tn1;
+                ee2 = ee1;
+                hte2 = o1;
+                hx2 = sn1;
+            }
+            else
+            {
+                sn2 = lh;
+                ee2 = rh;
+                hte2 = lh;
+                hx2 = rh;
+
+            }
+
+
+            if (!(lh == z1))
+                t2 = lh;
+            if (!(rh == z1))
+            {
+                tr2 = rh;
+                // An even lower bound is moved to the next odd number so the step-by-2 prime loop
+                // tests odd candidates; 2 itself is written separately.
+                if (tr2 % t1 == z1)
+                    tr2 += o1;
+            }
+
+
+            // ttr1 is one degree in radians (pi/180), tttr1 is the step in radians, and ts1 is the
+            // upper limit. For example, the defaults give a step of 10 degrees and a limit of
+            // 10*18 = 180 degrees.
+            ttr1 = pi / hte1;
+            tttr1 = ttr1 * sn2;
+            ts1 = tttr1 * ee2;
+            hx1 = hte2;
+            sn1 = hx2;
+
+
+
+            string td = "", tc = "";
+            bool up;
+
+            if (RadioButton8.Checked | RadioButton10.Checked)
+            {
+                TextBox6.Text = "Calculating ExpTbl...";
+
+                Refresh();
+                // Paths are relative to the working directory, three levels up. If the program is
+                // started from another folder, the file lands elsewhere or the directory is
+                // missing.
+                tc = "..\\\\..\\\\..\\\\ExpTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : EXP : LOG";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                td = "EXP";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                // up is true when the step is non-negative (hx1 >= 0), so the loop climbs to sn1;
+                // with a negative step it descends instead. A zero step never advances, but lh = 0
+                // falls back to a step of 1 above.
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcExp(tta1, t_tta1, epsilon, fp);
+                    x_ttr1 = WNum.calcLog(y_ttr1, t_tta1, epsilon, fp);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-EXP";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcExp(tta1, t_tta1, epsilon, fp);
+                    x_ttr1 = WNum.calcLog(y_ttr1, t_tta1, epsilon, fp);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton11.Checked | RadioButton14.Checked)
+            {
+                TextBox6.Text = "Calculating SinTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\SinTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : SIN : ASIN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                td = "SIN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcSin(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsin(y_ttr1, t_tta1, epsilon, fp, pi);
+                    // Angles are stored in radians and divided back by ttr1 so the file lists
+                    // degrees; the inverse result is converted the same way, making the round trip
+                    // visible as DEG : f : af.
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-SIN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcSin(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsin(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton12.Checked | RadioButton15.Checked)
+            {
+                TextBox6.Text = "Calculating CosTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\CosTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : COS : ACOS";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                td = "COS";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCos(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcos(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-COS";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCos(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcos(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton13.Checked | RadioButton16.Checked)
+            {
+                TextBox6.Text = "Calculating TanTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\TanTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : TAN : ATAN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                td = "TAN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcTan(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAtan(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-TAN";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcTan(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAtan(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton17.Checked | RadioButton20.Checked)
+            {
+                TextBox6.Text = "Calculating SinhTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\SinhTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : SINH : ASINH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "SINH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcSinh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsinh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-SINH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcSinh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsinh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton18.Checked | RadioButton21.Checked)
+            {
+                TextBox6.Text = "Calculating CoshTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\CoshTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : COSH : ACOSH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "COSH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCosh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcosh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-COSH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCosh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcosh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton19.Checked | RadioButton22.Checked)
+            {
+                TextBox6.Text = "Calculating TanhTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\TanhTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : TANH : ATANH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "TANH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcTanh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAtanh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-TANH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcTanh(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAtanh(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton23.Checked | RadioButton26.Checked)
+            {
+                TextBox6.Text = "Calculating CscTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\CscTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : CSC : ACSC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                td = "CSC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCsc(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcsc(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-CSC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCsc(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcsc(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton24.Checked | RadioButton27.Checked)
+            {
+                TextBox6.Text = "Calculating SecTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\SecTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : SEC : ASEC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "SEC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcSec(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsec(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-SEC";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcSec(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsec(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton25.Checked | RadioButton28.Checked)
+            {
+                TextBox6.Text = "Calculating CotTbl...";
+
+                Refresh();
+
+                tc = "..\\\\..\\\\..\\\\CotTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(sn2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(ee2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "DEG : COT : ACOT";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "COT";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCot(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcot(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-COT";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = tttr1 >= tttr1 - tttr1;
+                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCot(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcot(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton29.Checked | RadioButton32.Checked)
+            {
+                TextBox6.Text = "Calculating CschTbl...";
+
+                Refresh();
+                tc = "..\\\\..\\\\..\\\\CschTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : CSCH : ACSCH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "CSCH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCsch(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcsch(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-CSCH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCsch(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcsch(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton30.Checked | RadioButton33.Checked)
+            {
+                TextBox6.Text = "Calculating SechTbl...";
+
+                Refresh();
+
+                tc = "..\\\\..\\\\..\\\\SechTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : SECH : ASECH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "SECH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcSech(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsech(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+                    Refresh();
+                }
+
+                td = "-SECH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcSech(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAsech(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton31.Checked | RadioButton34.Checked)
+            {
+                TextBox6.Text = "Calculating CothTbl...";
+
+                Refresh();
+
+                tc = "..\\\\..\\\\..\\\\CothTbl.txt";
+                var TW = new IO.StreamWriter(tc);
+                td = WNum.strE(hte2);
+                TW.WriteLine(td);
+
+                TextBox1.Text = td;
+
+                td = WNum.strE(hx2);
+                TW.WriteLine(td);
+
+                TextBox2.Text = td;
+
+                td = "X : COTH : ACOTH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                td = "COTH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = x_tta1;
+
+                    y_ttr1 = WNum.calcCoth(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcoth(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "-COTH";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+                up = hx1 >= hx1 - hx1;
+                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                {
+                    tta1 = -x_tta1;
+
+                    y_ttr1 = WNum.calcCoth(tta1, t_tta1, epsilon, fp, pi);
+                    x_ttr1 = WNum.calcAcoth(y_ttr1, t_tta1, epsilon, fp, pi);
+                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                td = "END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                TW.Close();
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tc);
+
+                Refresh();
+            }
+            else if (RadioButton35.Checked | RadioButton36.Checked)
+            {
+                TextBox6.Text = "Calculating PrmTbl...";
+
+                Refresh();
+                // The prime list goes to a temporary file first, so PrmTbl.txt is only copied or
+                // appended once the whole scan has finished.
+                tc = "..\\\\..\\\\..\\\\PrmTbl_tmp.txt";
+                var TW = new IO.StreamWriter(tc);
+                // The upper bound goes into a header line for reference only; verification skips
+                // lines that start with '#'.
+                td = WNum.str(t2);
+                TW.WriteLine("#MAXNUM : " + td);
+
+                TextBox1.Text = td;
+
+                td = WNum.str(tr2);
+                TextBox2.Text = td;
+
+                td = "#PrimeNumber";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+
+                Refresh();
+
+                // 2 is written explicitly only when the range starts at or below 100, because the
+                // odd-only loop would never reach it.
+                if (tr2 <= hd1)
+                {
+                    td = WNum.str(t1);
+                    // The radix suffix "(10)" is removed so each line holds the bare decimal
+                    // number that the comparison with PrmData.txt expects.
+                    i = td.IndexOf("(10)");
+                    if (0 < i)
+                        td = td.Remove(i);
+                    TW.WriteLine(td);
+
+                    TextBox6.Text = td;
+
+                    Refresh();
+                }
+
+                up = t1 >= t1 - t1;
+                // Walks only odd candidates from tr2 up to t2 in steps of t1 (2); this is why tr2
+                // is bumped to odd earlier, since an even start would test only even numbers.
+                for (x_tta1 = tr2; up ? (x_tta1 <= t2) : (x_tta1 >= t2); x_tta1 += t1)
+                {
+                    if (WNum.isPrime(x_tta1))
+                    {
+                        td = WNum.str(x_tta1);
+                        i = td.IndexOf("(10)");
+                        if (0 < i)
+                            td = td.Remove(i);
+                        TW.WriteLine(td);
+
+                        TextBox6.Text = td;
+                        Refresh();
+                    }
+                }
+
+
+                td = "#END";
+                TW.WriteLine(td);
+
+                TextBox6.Text = td;
+                Refresh();
+
+                TW.Close();
+                string tf = "..\\\\..\\\\..\\\\PrmTbl.txt";
+
+                // A run starting at or below 100 replaces PrmTbl.txt outright; a higher start is
+                // taken as a continuation and appended, so runs must go in ascending order or the
+                // file falls out of order.
+                if (tr2 <= hd1)
+                    IO.File.Copy(tc, tf, true);
+                else
+                {
+                    AppendFile(tf, tc);
+                }
+
+                // The temporary file is deleted only after the copy or append succeeds; an
+                // exception above leaves it behind.
+                IO.File.Delete(tc);
+                TextBox6.Text = string.Format("a new file ('{0}') has been written", tf);
+
+                Refresh();
+
+                // tb stays true unless a mismatch is found.
+                bool tb = true;
+                tc = "..\\\\..\\\\..\\\\PrmTbl.txt";
+                string td1 = "", td2 = "";
+                var FC1 = new IO.StreamReader(tc);
+                var FC2 = new IO.StreamReader("..\\\\..\\\\..\\\\PrmData.txt");
+                // Verification compares PrmTbl.txt line by line with PrmData.txt, skipping lines
+                // that begin with '#'. It stops at the first value of at least m1 (1000000), so
+                // only primes below that are checked. PrmData.txt must list the same primes in the
+                // same order and format.
+                while (0 < FC1.Peek())
+                {
+                    td1 = FC1.ReadLine();
+                    // An empty line has no first character, so td1[0] throws here; the table never
+                    // writes empty lines.
+                    if (Operators.CompareString(Conversions.ToString(td1[0]), "#", false) == 0)
+                    {
+                    }
+                    else
+                    {
+                        // The first number at or above m1 ends the check as passed, so later lines
+                        // are never compared.
+                        if (m1 <= new WNum(10, td1, fp))
+                            break;
+                        td2 = FC2.ReadLine();
+                        // Ordinal text comparison: a line that differs only by a suffix or spacing
+                        // counts as a mismatch, which is why "(10)" is stripped before writing.
+                        if (Operators.CompareString(td1, td2, false) != 0)
+                        {
+                            tb = false;
+                            break;
+                        }
+                    }
+                }
+
+                if (tb)
+                    TextBox9.Text = "Verify : OK";
+                else
+                {
+                    TextBox9.Text = "Verify : ERROR";
+                    MessageBox.Show("Calc: " + td1 + " Data: " + td2);
+                }
+
+                Refresh();
+                FC1.Close();
+                FC2.Close();
+            }
+
+
+            if (ans.m_ef == 0)
+            {
+                ans = WNum.cardinal(ans, cd);
+                TextBox6.Text = WNum.strE(ans);
+            }
+            else
+            {
+                TextBox6.Text = "Illegal Number!";
+                if (ans.m_ef == 256)
+                {
+                    ans = WNum.cardinal(ans, cd);
+                    TextBox6.Text = WNum.strE(ans) + "　ｉ　（虚数）";
+                }
+            }
+
+            Button1.Enabled = true;
+            Button2.Enabled = true;
+            Button3.Enabled = true;
+            Button4.Enabled = true;
+            Button5.Enabled = true;
+            Button6.Enabled = true;
+            Button7.Enabled = true;
+            Button8.Enabled = true;
+            Button9.Enabled = true;
+            Button10.Enabled = true;
+            Button11.Enabled = true;
+            Button12.Enabled = true;
+            Button13.Enabled = true;
+            Button14.Enabled = true;
+            Button15.Enabled = true;
+
+            Refresh();
+        }
+
+
+
+        #region "Save - Load"
+
+        /// <summary>
+        /// Appends every line of fileName2 to the end of fileName, creating fileName if it does not
+        /// exist.
+        /// </summary>
+        public void AppendFile(string fileName, string fileName2)
+        {
+            var FC = new IO.StreamWriter(fileName, true);
+            var FE = new IO.StreamReader(fileName2);
+            // Peek returns -1 at end of stream. A line starting with NUL also gives 0, which would
+            // end the copy early.
+            while (0 < FE.Peek())
+                FC.WriteLine(FE.ReadLine());
+            FC.Close();
+            FE.Close();
+        }
+
+        #endregion
+    }
+}
