@@ -178,19 +178,19 @@ namespace WritingNumber
             }
 
             // A negative final carry means the digit array holds Base^k plus the (negative) true
-            // value, in complement form.
+            // value, in complement form, with k = end + 1: the top digit is Base + ff.
             if (0 < ff)
             {
                 c.Digits[end] = 1;
             }
             else if (ff < -1)
             {
-                c.Digits[end] = 1;
+                c.Digits[end] = c.Base - 2;
                 c.Sign = -1;
             }
             else if (ff < 0)
             {
-                c.Digits[end] = 0;
+                c.Digits[end] = c.Base - 1;
                 c.Sign = -1;
             }
             else
@@ -198,11 +198,10 @@ namespace WritingNumber
                 c.Digits[end] = 0;
             }
 
-            normalization(c);
-
-            // Converting complement to magnitude: tmpsub builds Base^k, with a single 1 at index
-            // c.Length. Adding it to c, whose Sign is -1, gives Base^k minus the complement, which
-            // is the absolute value. The sign is then restored and m_str rebuilt.
+            // Converting complement to magnitude, before normalization drops any leading zeros:
+            // tmpsub builds Base^k, with a single 1 at index c.Length. Adding it to c, whose Sign
+            // is -1, gives Base^k minus the complement, which is the absolute value. The sign is
+            // then restored and m_str rebuilt.
             if (c.Sign < 0)
             {
                 n4 = tmpsub(n4, c.Base, c.PointPosition, c.FractionDigits, c.Length + 1);
@@ -211,6 +210,8 @@ namespace WritingNumber
                 c.Sign = -1;
                 tostr(c);
             }
+
+            normalization(c);
 
             ret = c;
 
@@ -2531,7 +2532,7 @@ namespace WritingNumber
             f = int.Parse(fig.m_str);
 
             i = a.m_str.Length - 1;
-            while (0 < i && a.m_str[i] == '0')
+            while ((a.Sign < 0 ? 1 : 0) < i && a.m_str[i] == '0')
             {
                 a.m_str = a.m_str.Remove(i);
                 i = a.m_str.Length - 1;
@@ -2549,7 +2550,7 @@ namespace WritingNumber
             }
             a = new WNum(me.Base, a.m_str, me.FractionDigits);
 
-            e = new WNum(me.Base, string.Format("{0}", f), me.FractionDigits);
+            e = cardinal(new WNum(10, string.Format("{0}", f), me.FractionDigits), me.Base);
             ret = a.m_str + "#" + e.m_str + "(" + me.Base + ")";
             return ret;
         }
@@ -2589,7 +2590,7 @@ namespace WritingNumber
                 fig = me.Length - me.PointPosition - 1;
             }
 
-            WNum ret = new WNum(me.Base, string.Format("{0}", fig), me.FractionDigits);
+            WNum ret = cardinal(new WNum(10, string.Format("{0}", fig), me.FractionDigits), me.Base);
             return ret;
         }
 
@@ -3285,7 +3286,7 @@ namespace WritingNumber
             xe = cardinal(eps, 10);
 
             one = new WNum(10, "1", fp);
-            ret = calcExp(one, xw2, xe, fp);
+            ret = calcExp2(one, xw2, xe, fp);
 
             return ret;
         }
@@ -3510,7 +3511,7 @@ namespace WritingNumber
 
                 for (a = c; a >= two; a = a - one)
                 {
-                    idx = c - two;
+                    idx = a - two;
                     tmp[int.Parse(a.m_str)] = tmp[int.Parse(a.m_str)] + tmp[int.Parse(idx.m_str)];
                 }
 
