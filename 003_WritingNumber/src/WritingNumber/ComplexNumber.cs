@@ -540,6 +540,15 @@ public static ComplexNumber operator ^(ComplexNumber me, ComplexNumber obj)
 	return resst;
 }
 /// <summary>
+/// The power operator under the name Visual Basic's ^ looks for; C#'s operator ^ above is
+/// op_ExclusiveOr.
+/// </summary>
+[System.Runtime.CompilerServices.SpecialName]
+public static ComplexNumber op_Exponent(ComplexNumber me, ComplexNumber obj)
+{
+	return me ^ obj;
+}
+/// <summary>
 /// Natural log of a complex number: ln(r) + i*theta, returned in orthogonal form. The angle is the
 /// stored reduced angle, so only the principal value is given.
 /// </summary>
