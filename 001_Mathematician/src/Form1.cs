@@ -38,13 +38,13 @@ namespace Mathematician
             TextBox4.Text = string.Format("{0}", fp);
 
             Mac = int.Parse(TextBox5.Text);
-            var x = new WNum(lh.m_n, string.Format("{0}", Mac), fp);
+            var x = new WNum(lh.Base, string.Format("{0}", Mac), fp);
             var xx = WNum.EPSILON(fp, fp);
             var c = new WNum(cd, "2", fp);
             // The cached value is recomputed only when its integer part no longer matches 2 in the
             // current base cd, or when its precision differs from fp; otherwise the earlier result
             // is reused.
-            if (!(WNum.getInteger(e) == c) | !(e.m_fp == fp))
+            if (!(WNum.getInteger(e) == c) | !(e.FractionDigits == fp))
                 if (50 < fp)
                 {
                     // Eの近似値
@@ -74,7 +74,7 @@ namespace Mathematician
             var c = new WNum(cd, "3", fp);
             // Same cache test as calcE, with integer part 3. Above 50 digits, pi is computed;
             // otherwise the 50-digit stored value is used.
-            if (!(WNum.getInteger(pi) == c) | !(pi.m_fp == fp))
+            if (!(WNum.getInteger(pi) == c) | !(pi.FractionDigits == fp))
                 if (50 < fp)
                 {
                     // πの近似値
@@ -120,7 +120,7 @@ namespace Mathematician
 
             calcPI();
             /* 計算結果を反映 */
-            tbx.Text = WNum.str(pi);
+            tbx.Text = WNum.ToText(pi);
 
             // 計算用ボタンを押せるようにする
             Button1.Enabled = true;
@@ -185,15 +185,15 @@ namespace Mathematician
 
             // fp が小さい方を fp に合わせる
             // (最後に文字列にする際にその部分で多くの桁のゴミが生成される可能性がある為)
-            if (fp < lh.m_fp)
+            if (fp < lh.FractionDigits)
             {
-                fp = lh.m_fp;
+                fp = lh.FractionDigits;
                 TextBox4.Text = string.Format("{0}", fp);
             }
 
-            if (fp < rh.m_fp)
+            if (fp < rh.FractionDigits)
             {
-                fp = rh.m_fp;
+                fp = rh.FractionDigits;
                 TextBox4.Text = string.Format("{0}", fp);
             }
 
@@ -211,8 +211,8 @@ namespace Mathematician
             var epsilon = WNum.EPSILON(fp, fp);
 
             // Both operands are forced to the common precision before any operator runs.
-            lh.m_fp = fp;
-            rh.m_fp = fp;
+            lh.FractionDigits = fp;
+            rh.FractionDigits = fp;
 
             // 計算用ボタンを押せなくする
             Button1.Enabled = false;
@@ -392,9 +392,9 @@ namespace Mathematician
                 {
                     fp = 3;
 
-                    lh.m_fp = fp;
+                    lh.FractionDigits = fp;
                     WNum.normalization(lh);
-                    rh.m_fp = fp;
+                    rh.FractionDigits = fp;
                     WNum.normalization(rh);
 
                     TextBox4.Text = string.Format("{0}", fp);
@@ -410,9 +410,9 @@ namespace Mathematician
                 {
                     fp = 3;
 
-                    lh.m_fp = fp;
+                    lh.FractionDigits = fp;
                     WNum.normalization(lh);
-                    rh.m_fp = fp;
+                    rh.FractionDigits = fp;
                     WNum.normalization(rh);
 
                     TextBox4.Text = string.Format("{0}", fp);
@@ -424,9 +424,9 @@ namespace Mathematician
                     ans = new WNum(10, "0", fp);
             }
 
-            // m_ef 0 is a normal result; 256 is shown as imaginary by appending the marker. Any
+            // ErrorCode 0 is a normal result; 256 is shown as imaginary by appending the marker. Any
             // other non-zero code leaves "Illegal Number!".
-            if (ans.m_ef == 0)
+            if (ans.ErrorCode == 0)
             {
                 if (RadioButton36.Checked)
                 {
@@ -444,7 +444,7 @@ namespace Mathematician
             else
             {
                 TextBox6.Text = "Illegal Number!";
-                if (ans.m_ef == 256)
+                if (ans.ErrorCode == 256)
                 {
                     ans = WNum.cardinal(ans, cd);
                     TextBox6.Text = WNum.strE(ans) + "　ｉ　（虚数）";
@@ -1933,12 +1933,12 @@ namespace Mathematician
                 var TW = new IO.StreamWriter(tc);
                 // The upper bound goes into a header line for reference only; verification skips
                 // lines that start with '#'.
-                td = WNum.str(t2);
+                td = WNum.ToText(t2);
                 TW.WriteLine("#MAXNUM : " + td);
 
                 TextBox1.Text = td;
 
-                td = WNum.str(tr2);
+                td = WNum.ToText(tr2);
                 TextBox2.Text = td;
 
                 td = "#PrimeNumber";
@@ -1952,7 +1952,7 @@ namespace Mathematician
                 // odd-only loop would never reach it.
                 if (tr2 <= hd1)
                 {
-                    td = WNum.str(t1);
+                    td = WNum.ToText(t1);
                     // The radix suffix "(10)" is removed so each line holds the bare decimal
                     // number that the comparison with PrmData.txt expects.
                     i = td.IndexOf("(10)");
@@ -1972,7 +1972,7 @@ namespace Mathematician
                 {
                     if (WNum.isPrime(x_tta1))
                     {
-                        td = WNum.str(x_tta1);
+                        td = WNum.ToText(x_tta1);
                         i = td.IndexOf("(10)");
                         if (0 < i)
                             td = td.Remove(i);
@@ -2059,7 +2059,7 @@ namespace Mathematician
             }
 
 
-            if (ans.m_ef == 0)
+            if (ans.ErrorCode == 0)
             {
                 ans = WNum.cardinal(ans, cd);
                 TextBox6.Text = WNum.strE(ans);
@@ -2067,7 +2067,7 @@ namespace Mathematician
             else
             {
                 TextBox6.Text = "Illegal Number!";
-                if (ans.m_ef == 256)
+                if (ans.ErrorCode == 256)
                 {
                     ans = WNum.cardinal(ans, cd);
                     TextBox6.Text = WNum.strE(ans) + "　ｉ　（虚数）";
