@@ -9,8 +9,10 @@ fi
 export MONO_IOMAP=all
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 projects="003_WritingNumber/example/Example.csproj
-003_WritingNumber/tests/WritingNumber.Tests.csproj"
-suites="003_WritingNumber/tests/bin/Debug/net48/WritingNumber.Tests.dll"
+003_WritingNumber/tests/WritingNumber.Tests.csproj
+001_Mathematician/tests/Mathematician.Tests.csproj"
+suites="003_WritingNumber/tests/bin/Debug/net48/WritingNumber.Tests.dll
+001_Mathematician/tests/bin/Debug/net48/Mathematician.Tests.dll"
 for p in $projects; do
     dotnet build "$p" -nologo -v quiet
 done
