@@ -2,9 +2,9 @@ Imports System.IO
 Imports WritingNumber
 
 Public Class Form1
-    Public lh As WCmp 'WCmp
-    Public rh As WCmp 'WCmp
-    Public ans As WCmp 'WCmp
+    Public lh As ComplexNumber 'ComplexNumber
+    Public rh As ComplexNumber 'ComplexNumber
+    Public ans As ComplexNumber 'ComplexNumber
     Public pi As New WNum
     Public cd As Integer
     Public fp As Integer 'WNum 演算精度（固定小数点数）
@@ -20,7 +20,7 @@ Public Class Form1
         Dim c50 As New WNum(cd, "3", fp)
         ' pi is recomputed only when its integer part in base cd is not 3 or its precision differs
         ' from fp. Otherwise the cached value is reused.
-        If Not (WNum.getInteger(pi) = c50) Or Not (pi.m_fp = fp) Then
+        If Not (WNum.getInteger(pi) = c50) Or Not (pi.FractionDigits = fp) Then
             ' Above 50 digits pi is calculated; at 50 or fewer the PI50 routine is used.
             If (50 < fp) Then
                 pi = WNum.calcPI(fp)
@@ -52,7 +52,7 @@ Public Class Form1
         TextBox9.Text = "Calculating..."
         Me.Refresh()
 
-        ans = New WCmp()
+        ans = New ComplexNumber()
         fp = Math.Abs(Integer.Parse(TextBox6.Text))
         TextBox6.Text = String.Format("{0}", fp)
         ' The " P (極形式)" suffix marks an imaginary box as holding polar form. It must be cut off
@@ -60,37 +60,37 @@ Public Class Form1
         Dim i1 As Integer = TextBox2.Text.IndexOf(" P (極形式)")
         Dim s2 As String
         If (i1 < 0) Then
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
         Else
             s2 = TextBox2.Text.Remove(i1)
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
         End If
         i1 = TextBox4.Text.IndexOf(" P (極形式)")
         If (i1 < 0) Then
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
         Else
             s2 = TextBox4.Text.Remove(i1)
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
         End If
         cd = Math.Abs(Integer.Parse(TextBox5.Text))
         TextBox5.Text = String.Format("{0}", cd)
         Mac = Integer.Parse(TextBox7.Text)
         ' fp only grows here, so the working precision is never lower than that of any parsed
         ' part. The box is updated to show the raised value.
-        If (fp < lh.m_fp) Then
-            fp = lh.m_fp
+        If (fp < lh.FractionDigits) Then
+            fp = lh.FractionDigits
             TextBox6.Text = String.Format("{0}", fp)
         End If
-        If (fp < lh.mc_im.m_fp) Then
-            fp = lh.mc_im.m_fp
+        If (fp < lh.Imaginary.FractionDigits) Then
+            fp = lh.Imaginary.FractionDigits
             TextBox6.Text = String.Format("{0}", fp)
         End If
-        If (fp < rh.m_fp) Then
-            fp = rh.m_fp
+        If (fp < rh.FractionDigits) Then
+            fp = rh.FractionDigits
             TextBox6.Text = String.Format("{0}", fp)
         End If
-        If (fp < rh.mc_im.m_fp) Then
-            fp = rh.mc_im.m_fp
+        If (fp < rh.Imaginary.FractionDigits) Then
+            fp = rh.Imaginary.FractionDigits
             TextBox6.Text = String.Format("{0}", fp)
         End If
         Dim fc As New WNum(10, String.Format("{0}", Mac), fp)
@@ -102,8 +102,8 @@ Public Class Form1
         End If
         Dim eps As WNum = WNum.EPSILON(fp, fp)
         ' Both operands are set to the common precision before the operators run.
-        lh.m_fp = fp
-        rh.m_fp = fp
+        lh.FractionDigits = fp
+        rh.FractionDigits = fp
         If (RadioButton1.Checked = True) Then
             ans = lh + rh
         ElseIf (RadioButton2.Checked = True) Then
@@ -115,13 +115,13 @@ Public Class Form1
         ElseIf (RadioButton5.Checked = True) Then
             ans = lh ^ rh
         ElseIf (RadioButton6.Checked = True) Then
-            ans = WCmp.calcLog(lh, fc, eps, fp)
+            ans = ComplexNumber.calcLog(lh, fc, eps, fp)
         End If
-        ' A nonzero m_ef marks a failed result, so "Illegal Number!" is shown instead of digits.
-        If (ans.m_ef = 0) Then
+        ' A nonzero ErrorCode marks a failed result, so "Illegal Number!" is shown instead of digits.
+        If (ans.ErrorCode = 0) Then
             ' Results are converted to base cd only for display; ans itself keeps its value.
             Dim wn As WNum = WNum.cardinal(ans, cd)
-            Dim wi As WNum = WNum.cardinal(ans.mc_im, cd)
+            Dim wi As WNum = WNum.cardinal(ans.Imaginary, cd)
             TextBox8.Text = WNum.strE(wn)
             TextBox9.Text = WNum.strE(wi)
             If (ans.mc_phasor = True) Then
@@ -273,16 +273,16 @@ Public Class Form1
         ' the last calculation, not at the current box value.
         Dim i1 As Integer = TextBox2.Text.IndexOf(" P (極形式)")
         If (i1 < 0) Then
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
-            lh = WCmp.ToPhasor(lh)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
+            lh = ComplexNumber.ToPhasor(lh)
             TextBox1.Text = WNum.strE(lh)
-            TextBox2.Text = WNum.strE(lh.mc_im) & " P (極形式)"
+            TextBox2.Text = WNum.strE(lh.Imaginary) & " P (極形式)"
         Else
             Dim s2 As String = TextBox2.Text.Remove(i1)
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
-            lh = WCmp.ToOrthogonal(lh)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
+            lh = ComplexNumber.ToOrthogonal(lh)
             TextBox1.Text = WNum.strE(lh)
-            TextBox2.Text = WNum.strE(lh.mc_im)
+            TextBox2.Text = WNum.strE(lh.Imaginary)
         End If
         Button1.Enabled = True
         Button2.Enabled = True
@@ -322,16 +322,16 @@ Public Class Form1
         ' Same toggle as Button13, applied to operand 2.
         Dim i1 As Integer = TextBox4.Text.IndexOf(" P (極形式)")
         If (i1 < 0) Then
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
-            rh = WCmp.ToPhasor(rh)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
+            rh = ComplexNumber.ToPhasor(rh)
             TextBox3.Text = WNum.strE(rh)
-            TextBox4.Text = WNum.strE(rh.mc_im) & " P (極形式)"
+            TextBox4.Text = WNum.strE(rh.Imaginary) & " P (極形式)"
         Else
             Dim s2 As String = TextBox4.Text.Remove(i1)
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
-            rh = WCmp.ToOrthogonal(rh)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
+            rh = ComplexNumber.ToOrthogonal(rh)
             TextBox3.Text = WNum.strE(rh)
-            TextBox4.Text = WNum.strE(rh.mc_im)
+            TextBox4.Text = WNum.strE(rh.Imaginary)
         End If
         Button1.Enabled = True
         Button2.Enabled = True
@@ -370,10 +370,10 @@ Public Class Form1
         TextBox8.Text = "Calculating..."
         TextBox9.Text = "Calculating..."
         Me.Refresh()
-        Dim cs, cp, wlh, wrh, czo, clh, czh, czz, czp As WCmp
+        Dim cs, cp, wlh, wrh, czo, clh, czh, czz, czp As ComplexNumber
         Dim cn, ci, cf, c18, wbrh, wblh, czi, czr, cz As WNum
-        cs = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        cp = New WCmp(New WNum(10, "1", fp), New WNum(10, "0", fp), False)
+        cs = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        cp = New ComplexNumber(New WNum(10, "1", fp), New WNum(10, "0", fp), False)
         cn = New WNum(10, "0", fp)
         ci = New WNum(10, "1", fp)
         cf = New WNum(10, "0", fp)
@@ -383,13 +383,13 @@ Public Class Form1
         czi = New WNum(10, "0", fp)
         czr = New WNum(10, "0", fp)
         cz = New WNum(10, "0", fp)
-        wlh = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        wrh = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        czo = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        clh = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        czh = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        czz = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
-        czp = New WCmp(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        wlh = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        wrh = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        czo = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        clh = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        czh = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        czz = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
+        czp = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
 
         Dim fc As New WNum(10, String.Format("{0}", Mac), fp)
         If (fc < cn) Then
@@ -405,17 +405,17 @@ Public Class Form1
         Dim i1 As Integer = TextBox2.Text.IndexOf(" P (極形式)")
         Dim s2 As String
         If (i1 < 0) Then
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
         Else
             s2 = TextBox2.Text.Remove(i1)
-            lh = New WCmp(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
+            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
         End If
         i1 = TextBox4.Text.IndexOf(" P (極形式)")
         If (i1 < 0) Then
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
         Else
             s2 = TextBox4.Text.Remove(i1)
-            rh = New WCmp(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
+            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
         End If
         i1 = TextBox11.Text.IndexOf(" P (極形式)")
         If (i1 < 0) Then
@@ -432,8 +432,8 @@ Public Class Form1
         If (lh = cs) Or (rh = cs) Or (blh = cn) Or (brh = cn) Then
             'べき乗
             cf = pi / c18
-            wlh = New WCmp(New WNum(10, "2", fp), New WNum(10, cf.m_str, fp), True)
-            wrh = New WCmp(New WNum(10, "1", fp), New WNum(10, "0", fp), False)
+            wlh = New ComplexNumber(New WNum(10, "2", fp), New WNum(10, cf.m_str, fp), True)
+            wrh = New ComplexNumber(New WNum(10, "1", fp), New WNum(10, "0", fp), False)
             wbrh = wbrh
             wblh = ci
         Else
@@ -456,7 +456,7 @@ Public Class Form1
         st = WNum.strE(wlh)
         SW.WriteLine(st)
         TextBox1.Text = st
-        st = WNum.strE(wlh.mc_im)
+        st = WNum.strE(wlh.Imaginary)
         If (wlh.mc_phasor = True) Then
             st &= " P (極形式)"
         End If
@@ -465,7 +465,7 @@ Public Class Form1
         st = WNum.strE(wrh)
         SW.WriteLine(st)
         TextBox3.Text = st
-        st = WNum.strE(wrh.mc_im)
+        st = WNum.strE(wrh.Imaginary)
         If (wrh.mc_phasor = True) Then
             st &= " P (極形式)"
         End If
@@ -502,11 +502,11 @@ Public Class Form1
             czp = clh ^ czo
             czh = cp / czo
             czz = czp ^ czh
-            st = WNum.strE(czo) & " : " & WNum.strE(czo.mc_im) & " : " & WNum.strE(czp) & " : " & WNum.strE(czp.mc_im)
+            st = WNum.strE(czo) & " : " & WNum.strE(czo.Imaginary) & " : " & WNum.strE(czp) & " : " & WNum.strE(czp.Imaginary)
             SW.WriteLine(st)
             TextBox8.Text = st
             Me.Refresh()
-            st = WNum.strE(czh) & " : " & WNum.strE(czh.mc_im) & " : " & WNum.strE(czz) & " : " & WNum.strE(czz.mc_im)
+            st = WNum.strE(czh) & " : " & WNum.strE(czh.Imaginary) & " : " & WNum.strE(czz) & " : " & WNum.strE(czz.Imaginary)
             SW.WriteLine(st)
             TextBox9.Text = st
             Me.Refresh()
@@ -515,7 +515,7 @@ Public Class Form1
         SW.WriteLine(st)
         TextBox8.Text = st
         Me.Refresh()
-        clh = New WCmp(New WNum(10, "2", fp), New WNum(10, cf.m_str, fp), True)
+        clh = wlh
         ' The second pass repeats the table for the negated multiples -czi.
         For czi = cn To wbrh Step wblh
             czr = -czi
@@ -523,11 +523,11 @@ Public Class Form1
             czp = clh ^ czo
             czh = cp / czo
             czz = czp ^ czh
-            st = WNum.strE(czo) & " : " & WNum.strE(czo.mc_im) & " : " & WNum.strE(czp) & " : " & WNum.strE(czp.mc_im)
+            st = WNum.strE(czo) & " : " & WNum.strE(czo.Imaginary) & " : " & WNum.strE(czp) & " : " & WNum.strE(czp.Imaginary)
             SW.WriteLine(st)
             TextBox8.Text = st
             Me.Refresh()
-            st = WNum.strE(czh) & " : " & WNum.strE(czh.mc_im) & " : " & WNum.strE(czz) & " : " & WNum.strE(czz.mc_im)
+            st = WNum.strE(czh) & " : " & WNum.strE(czh.Imaginary) & " : " & WNum.strE(czz) & " : " & WNum.strE(czz.Imaginary)
             SW.WriteLine(st)
             TextBox9.Text = st
             Me.Refresh()
@@ -545,9 +545,9 @@ Public Class Form1
         TextBox8.Text = String.Format("a new file ('{0}') has been written", strPath)
         Me.Refresh()
         ' After the table, the display returns to the result of the last calculation.
-        If (ans.m_ef = 0) Then
+        If (ans.ErrorCode = 0) Then
             Dim wn As WNum = WNum.cardinal(ans, cd)
-            Dim wi As WNum = WNum.cardinal(ans.mc_im, cd)
+            Dim wi As WNum = WNum.cardinal(ans.Imaginary, cd)
             TextBox8.Text = WNum.strE(wn)
             TextBox9.Text = WNum.strE(wi)
             If (ans.mc_phasor = True) Then
