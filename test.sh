@@ -10,9 +10,11 @@ export MONO_IOMAP=all
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 projects="003_WritingNumber/example/Example.csproj
 003_WritingNumber/tests/WritingNumber.Tests.csproj
-001_Mathematician/tests/Mathematician.Tests.csproj"
+001_Mathematician/tests/Mathematician.Tests.csproj
+002_Complex/tests/Complex.Tests.vbproj"
 suites="003_WritingNumber/tests/bin/Debug/net48/WritingNumber.Tests.dll
-001_Mathematician/tests/bin/Debug/net48/Mathematician.Tests.dll"
+001_Mathematician/tests/bin/Debug/net48/Mathematician.Tests.dll
+002_Complex/tests/bin/Debug/net48/Complex.Tests.dll"
 for p in $projects; do
     dotnet build "$p" -nologo -v quiet
 done
