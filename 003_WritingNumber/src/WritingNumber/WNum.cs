@@ -2550,7 +2550,7 @@ namespace WritingNumber
             }
             a = new WNum(me.Base, a.m_str, me.FractionDigits);
 
-            e = cardinal(new WNum(10, string.Format("{0}", f), me.FractionDigits), me.Base);
+            e = cardinal(fig, me.Base);
             ret = a.m_str + "#" + e.m_str + "(" + me.Base + ")";
             return ret;
         }
