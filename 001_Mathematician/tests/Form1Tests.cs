@@ -206,6 +206,7 @@ namespace Mathematician.Tests
             AssertAnswers(form, "1(10)", 4, "Illegal Number!");
             AssertAnswers(form, "0(10)", 8, "Illegal Number!");
             AssertAnswers(form, "2(10)", 14, "Illegal Number!");
+            AssertAnswers(form, "0.5(10)", 26, "Illegal Number!");
         }
     }
 }

@@ -2669,6 +2669,7 @@ namespace WritingNumber
 
             ret = xn210(me, me.Base);
             ret = x102n(ret, n);
+            ret.ErrorCode = me.ErrorCode;
 
             return ret;
         }
