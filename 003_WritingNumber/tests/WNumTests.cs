@@ -163,6 +163,15 @@ namespace WritingNumber.Tests
         }
 
         [Fact]
+        public void RepeatingDigitsAreAddedAndMultipliedAsFractions()
+        {
+            Assert.Equal("0.4444444444(10)", WNum.ToText(N("1(10)") / N("3(10)") + N("1(10)") / N("9(10)")));
+            Assert.Equal("-0.3333333333(10)", WNum.ToText(N("-4(10)") / N("3(10)") + N("1(10)")));
+            Assert.Equal("0.6666666666(10)", WNum.ToText(N("2(10)") / N("9(10)") * N("3(10)")));
+            Assert.Equal("2(16)", WNum.ToText(N("0.AAAAAAAAAA(16)") * N("3(16)")));
+        }
+
+        [Fact]
         public void ExpReturnsAt45Digits()
         {
             WNum x = WNum.calcExp(new WNum("1(10)", 45, true), new WNum(10, "20", 45), WNum.EPSILON(45, 45), 45);

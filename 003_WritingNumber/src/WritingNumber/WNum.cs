@@ -456,16 +456,18 @@ namespace WritingNumber
                 }
 
                 //被除数の上位桁を取り出す
+                // Digits and the base are parsed in qw.Base, so they are written in its own
+                // notation: the base as "10", a digit as one character.
                 yw = new WNum(qw.Base, "0", qw.FractionDigits);
                 for (j = 0; j < nw.Length; j++)
                 {
                     if (Abs(yw) < Abs(qw))
                     {
-                        qt = string.Format("{0}", qw.Base);
+                        qt = "10";
                         tmp = new WNum(qw.Base, qt, qw.FractionDigits);
                         yw = opr_mul(yw, tmp);
 
-                        qt = string.Format("{0}", qw.Digits[qw.Length - j - zc]);
+                        qt = string.Format("{0}", int2char(qw.Digits[qw.Length - j - zc]));
                         tmp = new WNum(qw.Base, qt, qw.FractionDigits);
                         yw = opr_add(yw, tmp);
 
@@ -480,7 +482,7 @@ namespace WritingNumber
                     // none fits, the digit stays 0 from resize.
                     for (i = qw.Base - 1; 0 < i; i--)
                     {
-                        qt = string.Format("{0}", i);
+                        qt = string.Format("{0}", int2char(i));
                         tmp = new WNum(qw.Base, qt, qw.FractionDigits);
                         tmp = opr_mul(nw, tmp);
 
@@ -496,7 +498,7 @@ namespace WritingNumber
                         break;
                     }
 
-                    qt = string.Format("{0}", qw.Base);
+                    qt = "10";
                     tmp = new WNum(qw.Base, qt, qw.FractionDigits);
                     yw = opr_mul(yw, tmp);
 
@@ -505,7 +507,7 @@ namespace WritingNumber
                     // zero.
                     if ((j < tgteps) && 0 <= qw.Length - j - zc - ncnt)
                     {
-                        qt = string.Format("{0}", qw.Digits[qw.Length - j - zc - ncnt]);
+                        qt = string.Format("{0}", int2char(qw.Digits[qw.Length - j - zc - ncnt]));
                         tmp = new WNum(qw.Base, qt, qw.FractionDigits);
                         yw = opr_add(yw, tmp);
                     }
@@ -1940,17 +1942,17 @@ namespace WritingNumber
                 else
                 {
                     lcmv = Lcm(denA, denB);
-                    // Only the operand with the smaller denominator is scaled by the LCM. The sum
-                    // is then divided by denA, which assumes both denominators are now equal.
-                    if (denA < denB)
+                    // Each operand whose denominator is below the LCM is scaled up to it. The sum
+                    // is then divided by denA, which now equals denB.
+                    if (denA < lcmv)
                     {
-                        numA = opr_mul(numA, lcmv);
-                        denA = opr_mul(denA, lcmv);
+                        numA = opr_mul(numA, opr_div(lcmv, denA, rem));
+                        denA = lcmv;
                     }
-                    else if (denB < denA)
+                    if (denB < lcmv)
                     {
-                        numB = opr_mul(numB, lcmv);
-                        denB = opr_mul(denB, lcmv);
+                        numB = opr_mul(numB, opr_div(lcmv, denB, rem));
+                        denB = lcmv;
                     }
                     sum = opr_add(numA, numB);
                     res = opr_div(sum, denA, rem);
@@ -2720,8 +2722,8 @@ namespace WritingNumber
         }
 
         /// <summary>
-        /// Subtraction Euclid that exits early once either value falls below √b. The result is then
-        /// taken as the gcd candidate.
+        /// Subtraction Euclid that leaves its loop early once either value falls below √b, and
+        /// finishes those two values with Gcd.
         /// </summary>
         public static WNum GcdWithRoot(WNum a, WNum b)
         {
@@ -2764,12 +2766,13 @@ namespace WritingNumber
 
                     if (res2 < root)
                     {
-                        res1 = res2;
+                        res1 = Gcd(res1, res2);
                         break;
                     }
 
                     if (res1 < root)
                     {
+                        res1 = Gcd(res1, res2);
                         break;
                     }
                 }
@@ -2961,11 +2964,11 @@ namespace WritingNumber
                         {
                             yw3 = new WNum(n.Base, "10", n.FractionDigits);
                             yw3 = opr_sub(yw3, one);
-                            yw2 = new WNum(n.Base, string.Format("{0}", i), n.FractionDigits);
+                            yw2 = new WNum(n.Base, string.Format("{0}", int2char(i)), n.FractionDigits);
                             t_zeropd = GcdWithRoot(yw2, yw3);
                             yw2 = opr_div(yw2, t_zeropd, rem1);
                             yw3 = opr_div(yw3, t_zeropd, rem1);
-                            yw2 = opr_add(yw2, opr_mul(yw3, q_int));
+                            yw2 = opr_add(yw2, opr_mul(yw3, Abs(q_int)));
 
                             yw2.Sign = n.Sign;
                             normalization(yw2);
