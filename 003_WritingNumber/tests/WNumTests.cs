@@ -148,6 +148,7 @@ namespace WritingNumber.Tests
             Assert.Equal(1, (N("1(10)") % N("0(10)")).ErrorCode);
             Assert.Equal(1, WNum.calcLog(N("0(10)"), n, eps, fp).ErrorCode);
             Assert.Equal(1, WNum.calcAsin(N("2(10)"), n, eps, fp, pi).ErrorCode);
+            Assert.Equal(1, N("19(8)").ErrorCode);
         }
 
         // The slips mended in WNum.cs.

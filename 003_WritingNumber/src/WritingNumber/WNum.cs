@@ -1063,8 +1063,8 @@ namespace WritingNumber
         /// <summary>
         /// Parses m_str into Digits. Accepted form: an optional sign, digits and one '.', then an
         /// optional '#' exponent with its own sign, whose digits are read in the same base.
-        /// Fraction digits beyond FractionDigits are dropped, and a digit not below Base ends the
-        /// parse.
+        /// Fraction digits beyond FractionDigits are dropped. A digit not below Base, or any other
+        /// character, ends the parse and turns me itself into Error(1).
         /// </summary>
         static void fromstr(WNum me)
         {
@@ -1074,7 +1074,7 @@ namespace WritingNumber
 
             if (36 < me.Base)
             {
-                me = Error(1);
+                me.op_Assign(Error(1));
                 return;
             }
 
@@ -1202,7 +1202,7 @@ namespace WritingNumber
                     }
                     if (me.Base <= digit)
                     {
-                        me = Error(1);
+                        me.op_Assign(Error(1));
                         return;
                     }
                     // Digits are written from the top down. Subtracting dot skips the slot the '.'
@@ -1220,7 +1220,7 @@ namespace WritingNumber
                 }
                 else
                 {
-                    me = Error(1);
+                    me.op_Assign(Error(1));
                     return;
                 }
             }
