@@ -123,6 +123,9 @@ namespace Mathematician.Tests
             Box(form, 1).Text = "91(10)";
             Press(form, 1);
             Assert.Equal("false (素数でない)", Box(form, 6).Text);
+            Box(form, 1).Text = "1(10)";
+            Press(form, 1);
+            Assert.Equal("false (素数でない)", Box(form, 6).Text);
         }
 
         [Fact]

@@ -132,6 +132,8 @@ namespace WritingNumber.Tests
             Assert.Equal("13(10)", WNum.ToText(q));
             Assert.True(WNum.Decomposition(N("13(10)"), p, q));
             Assert.Equal("13(10)", WNum.ToText(q));
+            Assert.Equal("7(10)", WNum.ToText(WNum.GcdByFactors(N("7(10)"), N("14(10)"))));
+            Assert.Equal("7(10)", WNum.ToText(WNum.GcdByFactors(N("49(10)"), N("14(10)"))));
         }
 
         [Fact]

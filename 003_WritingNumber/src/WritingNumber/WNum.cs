@@ -2810,8 +2810,8 @@ namespace WritingNumber
 
             one = new WNum(res1.Base, "1", res1.FractionDigits);
             zero = new WNum(res1.Base, "0", res1.FractionDigits);
-            fla = isPrimeEasy(res1);
-            flb = isPrimeEasy(res2);
+            fla = res1 == one || isPrime(res1);
+            flb = res2 == one || isPrime(res2);
             ret = new WNum(res1.Base, "1", res1.FractionDigits);
             vct1 = new List<WNum>();
             vct2 = new List<WNum>();
@@ -2831,7 +2831,7 @@ namespace WritingNumber
                     tmp2 = new WNum(yw);
                     fla = isPrime(tmp2);
                 }
-                vct1.Add(new WNum(yw));
+                vct1.Add(new WNum(tmp2));
 
                 tmp2 = new WNum(res2);
                 while (!flb)
@@ -2842,7 +2842,7 @@ namespace WritingNumber
                     tmp2 = new WNum(yw);
                     flb = isPrime(tmp2);
                 }
-                vct2.Add(new WNum(yw));
+                vct2.Add(new WNum(tmp2));
 
                 fla = false;
                 for (kw = vct1.Count - 1; 0 <= kw; kw--)
@@ -3564,6 +3564,10 @@ namespace WritingNumber
             if (xw == two || xw == three)	//2と3は素数とする
             {
                 return true;
+            }
+            if (xw < two)
+            {
+                return false;
             }
 
             r30 = new WNum(10, "30", 3);
