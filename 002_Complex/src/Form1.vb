@@ -31,27 +31,6 @@ Public Class Form1
     End Sub
     '四則演算
     Private Sub Compute()
-        '処理不能防止
-        Button1.Enabled = False
-        Button2.Enabled = False
-        Button3.Enabled = False
-        Button4.Enabled = False
-        Button5.Enabled = False
-        Button6.Enabled = False
-        Button7.Enabled = False
-        Button8.Enabled = False
-        Button9.Enabled = False
-        Button10.Enabled = False
-        Button11.Enabled = False
-        Button12.Enabled = False
-        Button13.Enabled = False
-        Button14.Enabled = False
-        Button15.Enabled = False
-        '表示
-        TextBox8.Text = "Calculating..."
-        TextBox9.Text = "Calculating..."
-        Me.Refresh()
-
         ans = New ComplexNumber()
         fp = Math.Abs(Integer.Parse(TextBox6.Text))
         TextBox6.Text = String.Format("{0}", fp)
@@ -104,6 +83,26 @@ Public Class Form1
         ' Both operands are set to the common precision before the operators run.
         lh.FractionDigits = fp
         rh.FractionDigits = fp
+        '処理不能防止
+        Button1.Enabled = False
+        Button2.Enabled = False
+        Button3.Enabled = False
+        Button4.Enabled = False
+        Button5.Enabled = False
+        Button6.Enabled = False
+        Button7.Enabled = False
+        Button8.Enabled = False
+        Button9.Enabled = False
+        Button10.Enabled = False
+        Button11.Enabled = False
+        Button12.Enabled = False
+        Button13.Enabled = False
+        Button14.Enabled = False
+        Button15.Enabled = False
+        '表示
+        TextBox8.Text = "Calculating..."
+        TextBox9.Text = "Calculating..."
+        Me.Refresh()
         If (RadioButton1.Checked = True) Then
             ans = lh + rh
         ElseIf (RadioButton2.Checked = True) Then
@@ -269,37 +268,40 @@ Public Class Form1
         Button14.Enabled = False
         Button15.Enabled = False
         Me.Refresh()
-        ' Phasor toggles operand 1 between rectangular and polar form. It parses at the fp left by
-        ' the last calculation, not at the current box value.
-        Dim i1 As Integer = TextBox2.Text.IndexOf(" P (極形式)")
-        If (i1 < 0) Then
-            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
-            lh = ComplexNumber.ToPhasor(lh)
-            TextBox1.Text = WNum.strE(lh)
-            TextBox2.Text = WNum.strE(lh.Imaginary) & " P (極形式)"
-        Else
-            Dim s2 As String = TextBox2.Text.Remove(i1)
-            lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
-            lh = ComplexNumber.ToOrthogonal(lh)
-            TextBox1.Text = WNum.strE(lh)
-            TextBox2.Text = WNum.strE(lh.Imaginary)
-        End If
-        Button1.Enabled = True
-        Button2.Enabled = True
-        Button3.Enabled = True
-        Button4.Enabled = True
-        Button5.Enabled = True
-        Button6.Enabled = True
-        Button7.Enabled = True
-        Button8.Enabled = True
-        Button9.Enabled = True
-        Button10.Enabled = True
-        Button11.Enabled = True
-        Button12.Enabled = True
-        Button13.Enabled = True
-        Button14.Enabled = True
-        Button15.Enabled = True
-        Me.Refresh()
+        Try
+            ' Phasor toggles operand 1 between rectangular and polar form. It parses at the fp
+            ' left by the last calculation, not at the current box value.
+            Dim i1 As Integer = TextBox2.Text.IndexOf(" P (極形式)")
+            If (i1 < 0) Then
+                lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(TextBox2.Text, fp, True), False)
+                lh = ComplexNumber.ToPhasor(lh)
+                TextBox1.Text = WNum.strE(lh)
+                TextBox2.Text = WNum.strE(lh.Imaginary) & " P (極形式)"
+            Else
+                Dim s2 As String = TextBox2.Text.Remove(i1)
+                lh = New ComplexNumber(New WNum(TextBox1.Text, fp, True), New WNum(s2, fp, True), True)
+                lh = ComplexNumber.ToOrthogonal(lh)
+                TextBox1.Text = WNum.strE(lh)
+                TextBox2.Text = WNum.strE(lh.Imaginary)
+            End If
+        Finally
+            Button1.Enabled = True
+            Button2.Enabled = True
+            Button3.Enabled = True
+            Button4.Enabled = True
+            Button5.Enabled = True
+            Button6.Enabled = True
+            Button7.Enabled = True
+            Button8.Enabled = True
+            Button9.Enabled = True
+            Button10.Enabled = True
+            Button11.Enabled = True
+            Button12.Enabled = True
+            Button13.Enabled = True
+            Button14.Enabled = True
+            Button15.Enabled = True
+            Me.Refresh()
+        End Try
     End Sub
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
@@ -319,57 +321,42 @@ Public Class Form1
         Button14.Enabled = False
         Button15.Enabled = False
         Me.Refresh()
-        ' Same toggle as Button13, applied to operand 2.
-        Dim i1 As Integer = TextBox4.Text.IndexOf(" P (極形式)")
-        If (i1 < 0) Then
-            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
-            rh = ComplexNumber.ToPhasor(rh)
-            TextBox3.Text = WNum.strE(rh)
-            TextBox4.Text = WNum.strE(rh.Imaginary) & " P (極形式)"
-        Else
-            Dim s2 As String = TextBox4.Text.Remove(i1)
-            rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
-            rh = ComplexNumber.ToOrthogonal(rh)
-            TextBox3.Text = WNum.strE(rh)
-            TextBox4.Text = WNum.strE(rh.Imaginary)
-        End If
-        Button1.Enabled = True
-        Button2.Enabled = True
-        Button3.Enabled = True
-        Button4.Enabled = True
-        Button5.Enabled = True
-        Button6.Enabled = True
-        Button7.Enabled = True
-        Button8.Enabled = True
-        Button9.Enabled = True
-        Button10.Enabled = True
-        Button11.Enabled = True
-        Button12.Enabled = True
-        Button13.Enabled = True
-        Button14.Enabled = True
-        Button15.Enabled = True
-        Me.Refresh()
+        Try
+            ' Same toggle as Button13, applied to operand 2.
+            Dim i1 As Integer = TextBox4.Text.IndexOf(" P (極形式)")
+            If (i1 < 0) Then
+                rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(TextBox4.Text, fp, True), False)
+                rh = ComplexNumber.ToPhasor(rh)
+                TextBox3.Text = WNum.strE(rh)
+                TextBox4.Text = WNum.strE(rh.Imaginary) & " P (極形式)"
+            Else
+                Dim s2 As String = TextBox4.Text.Remove(i1)
+                rh = New ComplexNumber(New WNum(TextBox3.Text, fp, True), New WNum(s2, fp, True), True)
+                rh = ComplexNumber.ToOrthogonal(rh)
+                TextBox3.Text = WNum.strE(rh)
+                TextBox4.Text = WNum.strE(rh.Imaginary)
+            End If
+        Finally
+            Button1.Enabled = True
+            Button2.Enabled = True
+            Button3.Enabled = True
+            Button4.Enabled = True
+            Button5.Enabled = True
+            Button6.Enabled = True
+            Button7.Enabled = True
+            Button8.Enabled = True
+            Button9.Enabled = True
+            Button10.Enabled = True
+            Button11.Enabled = True
+            Button12.Enabled = True
+            Button13.Enabled = True
+            Button14.Enabled = True
+            Button15.Enabled = True
+            Me.Refresh()
+        End Try
     End Sub
 
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
-        Button1.Enabled = False
-        Button2.Enabled = False
-        Button3.Enabled = False
-        Button4.Enabled = False
-        Button5.Enabled = False
-        Button6.Enabled = False
-        Button7.Enabled = False
-        Button8.Enabled = False
-        Button9.Enabled = False
-        Button10.Enabled = False
-        Button11.Enabled = False
-        Button12.Enabled = False
-        Button13.Enabled = False
-        Button14.Enabled = False
-        Button15.Enabled = False
-        TextBox8.Text = "Calculating..."
-        TextBox9.Text = "Calculating..."
-        Me.Refresh()
         Dim cs, cp, wlh, wrh, czo, clh, czh, czz, czp As ComplexNumber
         Dim cn, ci, cf, c18, wbrh, wblh, czi, czr, cz As WNum
         cs = New ComplexNumber(New WNum(10, "0", fp), New WNum(10, "0", fp), False)
@@ -424,8 +411,26 @@ Public Class Form1
         Else
             s2 = TextBox11.Text.Remove(i1)
             blh = New WNum(TextBox10.Text, fp, True)
-            brh = New WNum(TextBox11.Text, fp, True)
+            brh = New WNum(s2, fp, True)
         End If
+        Button1.Enabled = False
+        Button2.Enabled = False
+        Button3.Enabled = False
+        Button4.Enabled = False
+        Button5.Enabled = False
+        Button6.Enabled = False
+        Button7.Enabled = False
+        Button8.Enabled = False
+        Button9.Enabled = False
+        Button10.Enabled = False
+        Button11.Enabled = False
+        Button12.Enabled = False
+        Button13.Enabled = False
+        Button14.Enabled = False
+        Button15.Enabled = False
+        TextBox8.Text = "Calculating..."
+        TextBox9.Text = "Calculating..."
+        Me.Refresh()
         ' Any zero operand, zero step or zero bound swaps in the default table: base 2∠(pi/18) in
         ' polar form, multiplier 1, step 1, bound 18. This also keeps the loop step below from
         ' ever being zero.

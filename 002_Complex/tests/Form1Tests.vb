@@ -119,6 +119,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub AnInputThatDoesNotParseLeavesTheButtonsEnabled()
+        Dim form = Start("five", "3(10)", "4(10)", "1(10)", "2(10)")
+        Dim calculate = form.Controls.Find("Button1", True)(0)
+        Assert.Throws(Of FormatException)(Sub() Press(form, 1))
+        Assert.True(calculate.Enabled)
+        Assert.Throws(Of FormatException)(Sub() Press(form, 15))
+        Assert.True(calculate.Enabled)
+        Box(form, 1).Text = "3"
+        Assert.Throws(Of ArgumentOutOfRangeException)(Sub() Press(form, 13))
+        Assert.True(calculate.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ZeroDivisorShowsIllegalNumber()
         Dim form = Start("5", "3(10)", "4(10)", "0(10)", "0(10)")
         AssertAnswer(form, 4, "Illegal Number!", "Illegal Number!")
