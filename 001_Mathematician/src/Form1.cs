@@ -115,28 +115,34 @@ namespace Mathematician
             // below blocks the UI thread.
             Refresh();
 
-            /* fp,cd を最新の値に更新 */
-            int fpt = int.Parse(TextBox4.Text);
+            // The buttons are enabled again even when a box does not parse.
+            try
+            {
+                /* fp,cd を最新の値に更新 */
+                int fpt = int.Parse(TextBox4.Text);
 
-            calcPI();
-            /* 計算結果を反映 */
-            tbx.Text = WNum.ToText(pi);
-
-            // 計算用ボタンを押せるようにする
-            Button1.Enabled = true;
-            Button2.Enabled = true;
-            Button3.Enabled = true;
-            Button4.Enabled = true;
-            Button5.Enabled = true;
-            Button6.Enabled = true;
-            Button7.Enabled = true;
-            Button8.Enabled = true;
-            Button9.Enabled = true;
-            Button10.Enabled = true;
-            Button11.Enabled = true;
-            Button12.Enabled = true;
-            Button13.Enabled = true;
-            Button14.Enabled = true;
+                calcPI();
+                /* 計算結果を反映 */
+                tbx.Text = WNum.ToText(pi);
+            }
+            finally
+            {
+                // 計算用ボタンを押せるようにする
+                Button1.Enabled = true;
+                Button2.Enabled = true;
+                Button3.Enabled = true;
+                Button4.Enabled = true;
+                Button5.Enabled = true;
+                Button6.Enabled = true;
+                Button7.Enabled = true;
+                Button8.Enabled = true;
+                Button9.Enabled = true;
+                Button10.Enabled = true;
+                Button11.Enabled = true;
+                Button12.Enabled = true;
+                Button13.Enabled = true;
+                Button14.Enabled = true;
+            }
         }
 
         #endregion
@@ -790,26 +796,6 @@ namespace Mathematician
         /// </summary>
         private void Button15_Click(object sender, EventArgs e)
         {
-            // 計算用ボタンを押せなくする
-            Button1.Enabled = false;
-            Button2.Enabled = false;
-            Button3.Enabled = false;
-            Button4.Enabled = false;
-            Button5.Enabled = false;
-            Button6.Enabled = false;
-            Button7.Enabled = false;
-            Button8.Enabled = false;
-            Button9.Enabled = false;
-            Button10.Enabled = false;
-            Button11.Enabled = false;
-            Button12.Enabled = false;
-            Button13.Enabled = false;
-            Button14.Enabled = false;
-            Button15.Enabled = false;
-
-            TextBox6.Text = "Calculating...";
-            Refresh();
-
             var z1 = new WNum(10, "0", fp);
             var o1 = new WNum(10, "1", fp);
             var t1 = new WNum(10, "2", fp);
@@ -870,6 +856,26 @@ namespace Mathematician
                 s = TextBox2.Text.Remove(i);
                 rh = new WNum(s, fp, true);
             }
+
+            // 計算用ボタンを押せなくする
+            Button1.Enabled = false;
+            Button2.Enabled = false;
+            Button3.Enabled = false;
+            Button4.Enabled = false;
+            Button5.Enabled = false;
+            Button6.Enabled = false;
+            Button7.Enabled = false;
+            Button8.Enabled = false;
+            Button9.Enabled = false;
+            Button10.Enabled = false;
+            Button11.Enabled = false;
+            Button12.Enabled = false;
+            Button13.Enabled = false;
+            Button14.Enabled = false;
+            Button15.Enabled = false;
+
+            TextBox6.Text = "Calculating...";
+            Refresh();
 
 
             // If either input is zero, both tables use defaults: degrees 0..180 in 10-degree

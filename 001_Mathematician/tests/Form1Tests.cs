@@ -202,6 +202,17 @@ namespace Mathematician.Tests
         }
 
         [Fact]
+        public void ANonIntegerPrecisionLeavesTheButtonsEnabled()
+        {
+            var form = Start("five");
+            var calculate = form.Controls.Find("Button1", true)[0];
+            Assert.Throws<System.FormatException>(() => Press(form, 15));
+            Assert.True(calculate.Enabled);
+            Assert.Throws<System.FormatException>(() => Press(form, 2));
+            Assert.True(calculate.Enabled);
+        }
+
+        [Fact]
         public void RefusedInputsShowIllegalNumber()
         {
             var form = Start("5");
