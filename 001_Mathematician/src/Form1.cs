@@ -2020,8 +2020,8 @@ namespace Mathematician
                 bool tb = true;
                 tc = "..\\\\..\\\\..\\\\PrmTbl.txt";
                 string td1 = "", td2 = "";
-                var FC1 = new IO.StreamReader(tc);
                 var FC2 = new IO.StreamReader("..\\\\..\\\\..\\\\PrmData.txt");
+                var FC1 = new IO.StreamReader(tc);
                 // Verification compares PrmTbl.txt line by line with PrmData.txt, skipping lines
                 // that begin with '#'. It stops at the first value of at least m1 (1000000), so
                 // only primes below that are checked. PrmData.txt must list the same primes in the
