@@ -1,5 +1,3 @@
-using System.Runtime.InteropServices;
-
 namespace WritingNumber
 {
 	/// <summary>
@@ -16,9 +14,7 @@ public bool mc_phasor;
 /// </summary>
 public ComplexNumber CopyFrom(ComplexNumber obj)
 {
-	ComplexNumber sst=null;
-	Imaginary = new WNum();
-	mc_phasor = false;
+	ComplexNumber copy;
 	this.Base = obj.Base;
 	this.Length = obj.Length;
 	this.Sign = obj.Sign;
@@ -26,28 +22,25 @@ public ComplexNumber CopyFrom(ComplexNumber obj)
 	this.FractionDigits = obj.FractionDigits;
 	this.ErrorCode = obj.ErrorCode;
 	this.Digits = (DigitArray)(obj.Digits.Clone());
-	this.m_str = (string)(obj.m_str.Clone());
-	this.Imaginary.ErrorCode = 256;
+	this.m_str = obj.m_str;
 	this.Imaginary = obj.Imaginary;
 	this.mc_phasor = obj.mc_phasor;
-	{sst=new ComplexNumber();sst.Base = obj.Base;
-	sst.Length = obj.Length;
-	sst.Sign = obj.Sign;
-	sst.PointPosition = obj.PointPosition;
-	sst.FractionDigits = obj.FractionDigits;
-	sst.ErrorCode = obj.ErrorCode;
-	sst.Digits = (DigitArray)(obj.Digits.Clone());
-	sst.m_str = (string)(obj.m_str.Clone());
-	sst.Imaginary.ErrorCode = 256;
-	sst.Imaginary = obj.Imaginary;
-	sst.mc_phasor = obj.mc_phasor;
-	return sst;}
+	copy = new ComplexNumber();
+	copy.Base = obj.Base;
+	copy.Length = obj.Length;
+	copy.Sign = obj.Sign;
+	copy.PointPosition = obj.PointPosition;
+	copy.FractionDigits = obj.FractionDigits;
+	copy.ErrorCode = obj.ErrorCode;
+	copy.Digits = (DigitArray)(obj.Digits.Clone());
+	copy.m_str = obj.m_str;
+	copy.Imaginary = obj.Imaginary;
+	copy.mc_phasor = obj.mc_phasor;
+	return copy;
 }
 public void CopyFrom(ref ComplexNumber result, ComplexNumber obj)
 {
-	ComplexNumber st=null;
-	Imaginary = new WNum();
-	mc_phasor = false;
+	ComplexNumber copy;
 	this.Base = obj.Base;
 	this.Length = obj.Length;
 	this.Sign = obj.Sign;
@@ -55,25 +48,21 @@ public void CopyFrom(ref ComplexNumber result, ComplexNumber obj)
 	this.FractionDigits = obj.FractionDigits;
 	this.ErrorCode = obj.ErrorCode;
 	this.Digits = (DigitArray)(obj.Digits.Clone());
-	this.m_str = (string)(obj.m_str.Clone());
-	this.Imaginary.ErrorCode = 256;
+	this.m_str = obj.m_str;
 	this.Imaginary = obj.Imaginary;
 	this.mc_phasor = obj.mc_phasor;
-	st = new ComplexNumber();
-	st.Imaginary = new WNum();
-	st.mc_phasor = false;
-	st.Base = obj.Base;
-	st.Length = obj.Length;
-	st.Sign = obj.Sign;
-	st.PointPosition = obj.PointPosition;
-	st.FractionDigits = obj.FractionDigits;
-	st.ErrorCode = obj.ErrorCode;
-	st.Digits = (DigitArray)(obj.Digits.Clone());
-	st.m_str = (string)(obj.m_str.Clone());
-	st.Imaginary.ErrorCode = 256;
-	st.Imaginary = obj.Imaginary;
-	st.mc_phasor = obj.mc_phasor;
-	result = new ComplexNumber(st);
+	copy = new ComplexNumber();
+	copy.Base = obj.Base;
+	copy.Length = obj.Length;
+	copy.Sign = obj.Sign;
+	copy.PointPosition = obj.PointPosition;
+	copy.FractionDigits = obj.FractionDigits;
+	copy.ErrorCode = obj.ErrorCode;
+	copy.Digits = (DigitArray)(obj.Digits.Clone());
+	copy.m_str = obj.m_str;
+	copy.Imaginary = obj.Imaginary;
+	copy.mc_phasor = obj.mc_phasor;
+	result = new ComplexNumber(copy);
 }
 /// <summary>
 /// Takes the real part from obj and resets this to orthogonal form; the ErrorCode of the new
@@ -81,7 +70,7 @@ public void CopyFrom(ref ComplexNumber result, ComplexNumber obj)
 /// </summary>
 public ComplexNumber Assign(WNum obj)
 {
-	ComplexNumber x=null;
+	ComplexNumber copy;
 	Imaginary = new WNum();
 	mc_phasor = false;
 	this.Base = obj.Base;
@@ -91,24 +80,23 @@ public ComplexNumber Assign(WNum obj)
 	this.FractionDigits = obj.FractionDigits;
 	this.ErrorCode = obj.ErrorCode;
 	this.Digits = (DigitArray)(obj.Digits.Clone());
-	this.m_str = (string)(obj.m_str.Clone());
+	this.m_str = obj.m_str;
 	this.Imaginary.ErrorCode = 256;
-	{x=new ComplexNumber();x.Imaginary = new WNum();
-	x.mc_phasor = false;
-	x.Base = obj.Base;
-	x.Length = obj.Length;
-	x.Sign = obj.Sign;
-	x.PointPosition = obj.PointPosition;
-	x.FractionDigits = obj.FractionDigits;
-	x.ErrorCode = obj.ErrorCode;
-	x.Digits = (DigitArray)(obj.Digits.Clone());
-	x.m_str = (string)(obj.m_str.Clone());
-	x.Imaginary.ErrorCode = 256;
-	return x;}
+	copy = new ComplexNumber();
+	copy.Base = obj.Base;
+	copy.Length = obj.Length;
+	copy.Sign = obj.Sign;
+	copy.PointPosition = obj.PointPosition;
+	copy.FractionDigits = obj.FractionDigits;
+	copy.ErrorCode = obj.ErrorCode;
+	copy.Digits = (DigitArray)(obj.Digits.Clone());
+	copy.m_str = obj.m_str;
+	copy.Imaginary.ErrorCode = 256;
+	return copy;
 }
 public void CopyFrom(ref ComplexNumber result, WNum obj)
 {
-	ComplexNumber st=null;
+	ComplexNumber copy;
 	Imaginary = new WNum();
 	mc_phasor = false;
 	this.Base = obj.Base;
@@ -118,45 +106,44 @@ public void CopyFrom(ref ComplexNumber result, WNum obj)
 	this.FractionDigits = obj.FractionDigits;
 	this.ErrorCode = obj.ErrorCode;
 	this.Digits = (DigitArray)(obj.Digits.Clone());
-	this.m_str = (string)(obj.m_str.Clone());
+	this.m_str = obj.m_str;
 	this.Imaginary.ErrorCode = 256;
-	st=new ComplexNumber();
-	st.Imaginary = new WNum();
-	st.mc_phasor = false;
-	st.Base = obj.Base;
-	st.Length = obj.Length;
-	st.Sign = obj.Sign;
-	st.PointPosition = obj.PointPosition;
-	st.FractionDigits = obj.FractionDigits;
-	st.ErrorCode = obj.ErrorCode;
-	st.Digits = (DigitArray)(obj.Digits.Clone());
-	st.m_str = (string)(obj.m_str.Clone());
-	st.Imaginary.ErrorCode = 256;
-	result = new ComplexNumber(st);
+	copy = new ComplexNumber();
+	copy.Base = obj.Base;
+	copy.Length = obj.Length;
+	copy.Sign = obj.Sign;
+	copy.PointPosition = obj.PointPosition;
+	copy.FractionDigits = obj.FractionDigits;
+	copy.ErrorCode = obj.ErrorCode;
+	copy.Digits = (DigitArray)(obj.Digits.Clone());
+	copy.m_str = obj.m_str;
+	copy.Imaginary.ErrorCode = 256;
+	result = new ComplexNumber(copy);
 }
 public ComplexNumber op_Assign(ComplexNumber obj)
 {
-	ComplexNumber sst=null;
-	ComplexNumber tmp=null;
-	this.CopyFrom(ref tmp, obj);
+	ComplexNumber copy;
+	ComplexNumber discard=null;
+	this.CopyFrom(ref discard, obj);
 	this.Imaginary = obj.Imaginary;
 	this.mc_phasor = obj.mc_phasor;
-	{sst=new ComplexNumber();sst.CopyFrom(ref tmp, obj);
-	sst.Imaginary = obj.Imaginary;
-	sst.mc_phasor = obj.mc_phasor;
-	return sst;}
+	copy = new ComplexNumber();
+	copy.CopyFrom(ref discard, obj);
+	copy.Imaginary = obj.Imaginary;
+	copy.mc_phasor = obj.mc_phasor;
+	return copy;
 }
 public void op_Assign(ref ComplexNumber result, ComplexNumber obj)
 {
-	ComplexNumber st=null;
+	ComplexNumber copy;
 	this.CopyFrom(new ComplexNumber(obj));
 	this.Imaginary = obj.Imaginary;
 	this.mc_phasor = obj.mc_phasor;
-	st=new ComplexNumber();
-	st.CopyFrom(new ComplexNumber(obj));
-	st.Imaginary = obj.Imaginary;
-	st.mc_phasor = obj.mc_phasor;
-	result = new ComplexNumber(st);
+	copy = new ComplexNumber();
+	copy.CopyFrom(new ComplexNumber(obj));
+	copy.Imaginary = obj.Imaginary;
+	copy.mc_phasor = obj.mc_phasor;
+	result = new ComplexNumber(copy);
 }
 public ComplexNumber(int n):base(n)
 {
@@ -172,7 +159,7 @@ public ComplexNumber()
 /// When polar is true, rlobj is taken as the magnitude and imobj as the angle, and setTheta reduces
 /// the angle into -pi..pi.
 /// </summary>
-public ComplexNumber(WNum rlobj, WNum imobj, [MarshalAs(UnmanagedType.U1)]bool polar)
+public ComplexNumber(WNum rlobj, WNum imobj, bool polar)
 {
 	this.Assign(new WNum(rlobj));
 	this.Imaginary = new WNum(imobj);
@@ -193,8 +180,6 @@ public ComplexNumber(WNum rlobj, WNum imobj)
 /// </summary>
 public ComplexNumber(ComplexNumber obj)
 {
-	this.Imaginary = new WNum();
-	this.mc_phasor = false;
 	this.Base = obj.Base;
 	this.Length = obj.Length;
 	this.Sign = obj.Sign;
@@ -202,12 +187,11 @@ public ComplexNumber(ComplexNumber obj)
 	this.FractionDigits = obj.FractionDigits;
 	this.ErrorCode = obj.ErrorCode;
 	this.Digits = (DigitArray)(obj.Digits.Clone());
-	this.m_str = (string)(obj.m_str.Clone());
-	this.Imaginary.ErrorCode = 256;
+	this.m_str = obj.m_str;
 	this.Imaginary = obj.Imaginary;
 	this.mc_phasor = obj.mc_phasor;
 }
-public static void setPhasor(ComplexNumber me, [MarshalAs(UnmanagedType.U1)]bool polar)
+public static void setPhasor(ComplexNumber me, bool polar)
 {
 	me.mc_phasor = polar;
 }
@@ -217,41 +201,33 @@ public static void setPhasor(ComplexNumber me, [MarshalAs(UnmanagedType.U1)]bool
 /// </summary>
 public static void setTheta(ComplexNumber me)
 {
-	WNum lc=null;
-	WNum im;
-	int o;
-	WNum thn,pii;
-	WNum stl=null;
-	lc=null;
-	WNum zrs=null;
-	pii=null;
-	thn=null;
-	im=null;
+	WNum angle;
+	int fp;
+	WNum twoPi,two;
+	WNum magnitude;
+	WNum pi;
 	// Pi is computed to the real part's FractionDigits, so the angle is reduced at the precision
 	// of the magnitude.
-	o = me.FractionDigits;
-	stl = new WNum(me);
-	lc = new WNum(me.Imaginary);
-	zrs = new WNum(10, "0", o);
-	pii = new WNum(10, "2", o);
-	thn = new WNum();
-	im = new WNum();
-	if(50 < o){
-		im = WNum.calcPI(o);
+	fp = me.FractionDigits;
+	magnitude = new WNum(me);
+	angle = new WNum(me.Imaginary);
+	two = new WNum(10, "2", fp);
+	if(50 < fp){
+		pi = WNum.calcPI(fp);
 	}else{
-		im = WNum.PI50(o);
+		pi = WNum.PI50(fp);
 	}
-	thn = im * pii;
+	twoPi = pi * two;
 	// After the remainder by 2*pi the angle can still lie outside -pi..pi; one shift by 2*pi
 	// brings it back, e.g. 4 becomes 4 - 6.283... = -2.283...
-	lc = lc % thn;
-	if(lc < -im){
-		lc = thn + lc;
-	}else if(im < lc){
-		lc = -thn + lc;
+	angle = angle % twoPi;
+	if(angle < -pi){
+		angle = twoPi + angle;
+	}else if(pi < angle){
+		angle = -twoPi + angle;
 	}
-	me.Assign(stl);
-	me.Imaginary = lc;
+	me.Assign(magnitude);
+	me.Imaginary = angle;
 	me.mc_phasor = true;
 }
 /// <summary>
@@ -260,18 +236,11 @@ public static void setTheta(ComplexNumber me)
 /// </summary>
 public static bool operator ==(ComplexNumber me, ComplexNumber obj)
 {
-	ComplexNumber cF;
-	ComplexNumber st=null;
-	cF=null;
-	st = new ComplexNumber(me);
-	cF = new ComplexNumber(obj);
-	bool bl = (((WNum)st == (WNum)cF) && (st.Imaginary == cF.Imaginary) ? true : false);
-	return bl;
+	return (WNum)me == (WNum)obj && me.Imaginary == obj.Imaginary;
 }
 public static bool operator !=(ComplexNumber me, ComplexNumber obj)
 {
-	bool bl = (!(me == obj) ? true : false);
-	return bl;
+	return !(me == obj);
 }
 /// <summary>
 /// Ordering compares magnitudes only, so 3+4i and 5 are neither less nor greater than each other,
@@ -279,33 +248,19 @@ public static bool operator !=(ComplexNumber me, ComplexNumber obj)
 /// </summary>
 public static bool operator <(ComplexNumber me, ComplexNumber obj)
 {
-	WNum rhs;
-	WNum lc=null;
-	rhs=null;
-	lc = Magnitude(me);
-	rhs = Magnitude(obj);
-	bool bl = (lc < rhs ? true : false);
-	return bl;
+	return Magnitude(me) < Magnitude(obj);
 }
 public static bool operator <=(ComplexNumber me, ComplexNumber obj)
 {
-	WNum rhs;
-	WNum lc=null;
-	rhs=null;
-	lc = Magnitude(me);
-	rhs = Magnitude(obj);
-	bool bl = (lc <= rhs ? true : false);
-	return bl;
+	return Magnitude(me) <= Magnitude(obj);
 }
 public static bool operator >(ComplexNumber me, ComplexNumber obj)
 {
-	bool bl = (!(me <= obj) ? true : false);
-	return bl;
+	return !(me <= obj);
 }
 public static bool operator >=(ComplexNumber me, ComplexNumber obj)
 {
-	bool bl = (!(me < obj) ? true : false);
-	return bl;
+	return !(me < obj);
 }
 /// <summary>
 /// The WNum operand is promoted to a complex number with a zero imaginary part at the same base and
@@ -313,10 +268,8 @@ public static bool operator >=(ComplexNumber me, ComplexNumber obj)
 /// </summary>
 public static ComplexNumber operator -(ComplexNumber me, WNum obj)
 {
-	ComplexNumber rhs=null;
-	rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
-	ComplexNumber resst = me - rhs;
-	return resst;
+	ComplexNumber rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
+	return me - rhs;
 }
 /// <summary>
 /// Both operands are brought to orthogonal form first; the result takes the form of the left
@@ -325,9 +278,8 @@ public static ComplexNumber operator -(ComplexNumber me, WNum obj)
 public static ComplexNumber operator -(ComplexNumber me, ComplexNumber obj)
 {
 	ComplexNumber result;
-	ComplexNumber obja=null;
-	ComplexNumber objb=null;
-	result=null;
+	ComplexNumber obja;
+	ComplexNumber objb;
 	obja = new ComplexNumber(me);
 	objb = new ComplexNumber(obj);
 	if(me.mc_phasor){
@@ -342,14 +294,12 @@ public static ComplexNumber operator -(ComplexNumber me, ComplexNumber obj)
 	if(me.mc_phasor){
 		result = ComplexNumber.ToPhasor(result);
 	}
-	ComplexNumber resst = result;
-	return resst;
+	return result;
 }
 public static ComplexNumber operator -(ComplexNumber me)
 {
 	ComplexNumber result;
-	ComplexNumber obja=null;
-	result=null;
+	ComplexNumber obja;
 	obja = new ComplexNumber(me);
 	if(me.mc_phasor){
 		obja = ComplexNumber.ToOrthogonal(obja);
@@ -360,22 +310,18 @@ public static ComplexNumber operator -(ComplexNumber me)
 	if(me.mc_phasor){
 		result = ComplexNumber.ToPhasor(result);
 	}
-	ComplexNumber resst = result;
-	return resst;
+	return result;
 }
 public static ComplexNumber operator +(ComplexNumber me, WNum obj)
 {
-	ComplexNumber rhs=null;
-	rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
-	ComplexNumber resst = me + rhs;
-	return resst;
+	ComplexNumber rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
+	return me + rhs;
 }
 public static ComplexNumber operator +(ComplexNumber me, ComplexNumber obj)
 {
 	ComplexNumber result;
-	ComplexNumber obja=null;
-	ComplexNumber objb=null;
-	result=null;
+	ComplexNumber obja;
+	ComplexNumber objb;
 	obja = new ComplexNumber(me);
 	objb = new ComplexNumber(obj);
 	if(me.mc_phasor){
@@ -390,25 +336,21 @@ public static ComplexNumber operator +(ComplexNumber me, ComplexNumber obj)
 	if(me.mc_phasor){
 		result = ComplexNumber.ToPhasor(result);
 	}
-	ComplexNumber resst = result;
-	return resst;
+	return result;
 }
 public static ComplexNumber operator *(ComplexNumber me, WNum obj)
 {
-	ComplexNumber rhs=null;
-	rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
-	ComplexNumber resst = me * rhs;
-	return resst;
+	ComplexNumber rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
+	return me * rhs;
 }
 /// <summary>
 /// (a+bi)(c+di) = (ac-bd) + (ad+bc)i, worked out on orthogonal parts.
 /// </summary>
 public static ComplexNumber operator *(ComplexNumber me, ComplexNumber obj)
 {
-	ComplexNumber obja=null;
+	ComplexNumber obja;
 	ComplexNumber result;
-	ComplexNumber objb=null;
-	result=null;
+	ComplexNumber objb;
 	obja = new ComplexNumber(me);
 	objb = new ComplexNumber(obj);
 	if(me.mc_phasor){
@@ -419,19 +361,16 @@ public static ComplexNumber operator *(ComplexNumber me, ComplexNumber obj)
 	}
 	result = new ComplexNumber();
 	result.Assign((WNum)obja * (WNum)objb - obja.Imaginary * objb.Imaginary);
-	result.Imaginary = obja.Imaginary * (WNum)objb + (WNum)obja * objb.Imaginary;
+	result.Imaginary = obja.Imaginary * objb + (WNum)obja * objb.Imaginary;
 	if(me.mc_phasor){
 		result = ComplexNumber.ToPhasor(result);
 	}
-	ComplexNumber resst = result;
-	return resst;
+	return result;
 }
 public static ComplexNumber operator /(ComplexNumber me, WNum obj)
 {
-	ComplexNumber rhs=null;
-	rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
-	ComplexNumber resst = me / rhs;
-	return resst;
+	ComplexNumber rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
+	return me / rhs;
 }
 /// <summary>
 /// Divides by multiplying with the conjugate: ((ac+bd) + (bc-ad)i) / (c*c+d*d), where sqabs gives
@@ -439,10 +378,10 @@ public static ComplexNumber operator /(ComplexNumber me, WNum obj)
 /// </summary>
 public static ComplexNumber operator /(ComplexNumber me, ComplexNumber obj)
 {
-	ComplexNumber obja=null;
-	ComplexNumber objb=null;
+	ComplexNumber obja;
+	ComplexNumber objb;
 	ComplexNumber result;
-	WNum list=null;
+	WNum norm;
 	obja = new ComplexNumber(me);
 	objb = new ComplexNumber(obj);
 	if(me.mc_phasor){
@@ -452,21 +391,18 @@ public static ComplexNumber operator /(ComplexNumber me, ComplexNumber obj)
 		objb = ComplexNumber.ToOrthogonal(objb);
 	}
 	result = new ComplexNumber();
-	list = sqabs(objb);
-	result.Assign((((WNum)obja * (WNum)objb + obja.Imaginary * objb.Imaginary) / list));
-	result.Imaginary = (obja.Imaginary * (WNum)objb - (WNum)obja * objb.Imaginary) / list;
+	norm = sqabs(objb);
+	result.Assign(((WNum)obja * (WNum)objb + obja.Imaginary * objb.Imaginary) / norm);
+	result.Imaginary = (obja.Imaginary * objb - (WNum)obja * objb.Imaginary) / norm;
 	if(me.mc_phasor){
 		result = ComplexNumber.ToPhasor(result);
 	}
-	ComplexNumber resst = result;
-	return resst;
+	return result;
 }
 public static ComplexNumber operator ^(ComplexNumber me, WNum obj)
 {
-	ComplexNumber rhs=null;
-	rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
-	ComplexNumber resst = me ^ rhs;
-	return resst;
+	ComplexNumber rhs = new ComplexNumber(obj, new WNum(obj.Base, "0", obj.FractionDigits));
+	return me ^ rhs;
 }
 /// <summary>
 /// For a = r*e^(i*p) and w = x+yi, a^w has magnitude r^x * e^(-p*y) and angle y*ln(r) + x*p; the
@@ -474,69 +410,55 @@ public static ComplexNumber operator ^(ComplexNumber me, WNum obj)
 /// </summary>
 public static ComplexNumber operator ^(ComplexNumber me, ComplexNumber obj)
 {
-	ComplexNumber obja=null;
-	ComplexNumber objb=null;
-	int zh;
-	WNum q;
-	WNum r=null;
-	q=null;
-	ComplexNumber lg;
-	WNum th,nr,pw;
-	WNum nm=null;
-	pw=null;
-	nr=null;
-	th=null;
-	WNum er,im;
-	WNum sl=null;
-	im=null;
-	er=null;
-	lg=null;
+	ComplexNumber obja;
+	ComplexNumber objb;
+	int f;
+	WNum ee;
+	WNum nn;
+	ComplexNumber result;
+	WNum y,x,p;
+	WNum r;
+	WNum angle,magnitude;
+	WNum decay;
 	obja = new ComplexNumber(me);
 	objb = new ComplexNumber(obj);
-	r=null;
-	q=null;
 	// The static m_xor_fp, m_xor_nn and m_xor_ee override the working precision, the n argument
 	// and the epsilon when set; otherwise the left operand's FractionDigits, 20 and EPSILON are
 	// used.
 	if(0 != WNum.m_xor_fp){
-		zh = WNum.m_xor_fp;
+		f = WNum.m_xor_fp;
 	}else{
-		zh = obja.FractionDigits;
+		f = obja.FractionDigits;
 	}
 	if(null != (object)WNum.m_xor_nn){
-		r = WNum.m_xor_nn;
+		nn = WNum.m_xor_nn;
 	}else{
-		r = new WNum(10, "20", zh);
+		nn = new WNum(10, "20", f);
 	}
 	if(null != (object)WNum.m_xor_ee){
-		q = WNum.m_xor_ee;
+		ee = WNum.m_xor_ee;
 	}else{
-		q = WNum.EPSILON(zh, zh);
+		ee = WNum.EPSILON(f, f);
 	}
-	nm=null;
-	pw=null;
-	nr=null;
-	th=null;
 	if(!obja.mc_phasor){
 		obja = ComplexNumber.ToPhasor(obja);
 	}
-	nm = obja;
-	pw = obja.Imaginary;
+	r = obja;
+	p = obja.Imaginary;
 	if(objb.mc_phasor){
 		objb = ComplexNumber.ToOrthogonal(objb);
 	}
-	nr = objb;
-	th = objb.Imaginary;
-	sl = WNum.calcExp(pw * -th, r, q, zh);
-	im = (nm ^ nr) * sl;
-	er = th * WNum.calcLog(nm, r, q, zh) + nr * pw;
-	lg = new ComplexNumber(im, er, true);
+	x = objb;
+	y = objb.Imaginary;
+	decay = WNum.calcExp(p * -y, nn, ee, f);
+	magnitude = (r ^ x) * decay;
+	angle = y * WNum.calcLog(r, nn, ee, f) + x * p;
+	result = new ComplexNumber(magnitude, angle, true);
 	// The result is returned in the same form as the left operand.
 	if(!me.mc_phasor){
-		lg = ComplexNumber.ToOrthogonal(lg);
+		result = ComplexNumber.ToOrthogonal(result);
 	}
-	ComplexNumber resst = lg;
-	return resst;
+	return result;
 }
 /// <summary>
 /// The power operator under the name Visual Basic's ^ looks for; C#'s operator ^ above is
@@ -553,28 +475,19 @@ public static ComplexNumber op_Exponent(ComplexNumber me, ComplexNumber obj)
 /// </summary>
 public static ComplexNumber calcLog(ComplexNumber me, WNum n, WNum eps, int fp)
 {
-	ComplexNumber copy=null;
-	ComplexNumber lg;
-	WNum bs,oh,ae;
-	WNum st=null;
-	ae=null;
-	lg=null;
-	oh=null;
-	bs=null;
+	ComplexNumber copy;
+	ComplexNumber result;
+	WNum ln;
 	copy = new ComplexNumber(me);
 	if(!copy.mc_phasor){
 		copy = ComplexNumber.ToPhasor(copy);
 	}
-	st = new WNum(n);
-	ae = new WNum(eps);
-	lg = new ComplexNumber();
-	oh = copy;
-	bs = WNum.calcLog(oh, st, ae, fp);
-	lg.Assign(bs);
-	lg.Imaginary = copy.Imaginary;
-	lg.mc_phasor = false;
-	ComplexNumber resst = lg;
-	return resst;
+	result = new ComplexNumber();
+	ln = WNum.calcLog(copy, new WNum(n), new WNum(eps), fp);
+	result.Assign(ln);
+	result.Imaginary = copy.Imaginary;
+	result.mc_phasor = false;
+	return result;
 }
 /// <summary>
 /// Squared magnitude; in polar form this is the stored magnitude squared, in orthogonal form re*re
@@ -582,19 +495,17 @@ public static ComplexNumber calcLog(ComplexNumber me, WNum n, WNum eps, int fp)
 /// </summary>
 public static WNum sqabs(ComplexNumber me)
 {
-	WNum re=null;
-	WNum resst,list;
-	WNum im=null;
-	list=null;
-	re = new WNum((WNum)me);
+	WNum re;
+	WNum result;
+	WNum im;
+	re = new WNum(me);
 	if(me.mc_phasor){
-		resst = re * re;
+		result = re * re;
 	}else{
 		im = me.Imaginary;
-		list = re * re + im * im;
-		resst = list;
+		result = re * re + im * im;
 	}
-	return resst;
+	return result;
 }
 /// <summary>
 /// In polar form the stored magnitude is returned as is, with no copy; in orthogonal form the
@@ -602,21 +513,18 @@ public static WNum sqabs(ComplexNumber me)
 /// </summary>
 public static WNum Magnitude(ComplexNumber me)
 {
-	WNum re=null;
-	WNum resst,list,hu;
-	WNum im=null;
-	hu=null;
-	list=null;
+	WNum re;
+	WNum result,half;
+	WNum im;
 	if(me.mc_phasor){
-		resst = me;
+		result = me;
 	}else{
-		re = new WNum((WNum)me);
+		re = new WNum(me);
 		im = new WNum(me.Imaginary);
-		hu = new WNum(10, "0.5", re.FractionDigits);
-		list = (re * re + im * im) ^ hu;
-		resst = list;
+		half = new WNum(10, "0.5", re.FractionDigits);
+		result = (re * re + im * im) ^ half;
 	}
-	return resst;
+	return result;
 }
 /// <summary>
 /// Angle of the number. In orthogonal form it is taken from calcAtan2 with the real part first and
@@ -624,19 +532,16 @@ public static WNum Magnitude(ComplexNumber me)
 /// </summary>
 public static WNum theta(ComplexNumber me, WNum n, WNum eps, int fp, WNum pi)
 {
-	WNum resst,ut,ln;
-	WNum im=null;
-	ln=null;
-	ut=null;
+	WNum result,im;
+	WNum re;
 	if(me.mc_phasor){
-		resst = me.Imaginary;
+		result = me.Imaginary;
 	}else{
-		im = new WNum((WNum)me);
-		ln = new WNum(me.Imaginary);
-		ut = WNum.calcAtan2(im, ln, n, eps, fp, pi);
-		resst = ut;
+		re = new WNum(me);
+		im = new WNum(me.Imaginary);
+		result = WNum.calcAtan2(re, im, n, eps, fp, pi);
 	}
-	return resst;
+	return result;
 }
 /// <summary>
 /// Converts to polar form; a value already polar is returned as a copy. The magnitude and angle are
@@ -644,42 +549,34 @@ public static WNum theta(ComplexNumber me, WNum n, WNum eps, int fp, WNum pi)
 /// </summary>
 public static ComplexNumber ToPhasor(ComplexNumber me)
 {
-	ComplexNumber work=null;
+	ComplexNumber work;
 	int fp;
-	WNum q;
-	WNum epsilon=null;
-	q=null;
-	int fp2;
-	ComplexNumber e=null;
-	WNum y,s;
-	WNum o=null;
-	WNum pi=null;
-	y=null;
-	s=null;
+	WNum ee;
+	WNum nn;
+	int f;
+	ComplexNumber result;
+	WNum angle,magnitude;
+	WNum pi;
 	work = new ComplexNumber(me);
 	if(work.mc_phasor){
-		e=work;
+		result=work;
 	}else{
 		fp = work.FractionDigits;
-		epsilon=null;
-		q=null;
 		if(0 != WNum.m_xor_fp){
-			fp2 = WNum.m_xor_fp;
+			f = WNum.m_xor_fp;
 		}else{
-			fp2 = work.FractionDigits;
+			f = work.FractionDigits;
 		}
 		if(null != (object)WNum.m_xor_nn){
-			epsilon = WNum.m_xor_nn;
+			nn = WNum.m_xor_nn;
 		}else{
-			epsilon = new WNum(10, "20", fp2);
+			nn = new WNum(10, "20", f);
 		}
 		if(null != (object)WNum.m_xor_ee){
-			q = WNum.m_xor_ee;
+			ee = WNum.m_xor_ee;
 		}else{
-			q = WNum.EPSILON(fp2, fp2);
+			ee = WNum.EPSILON(f, f);
 		}
-		o = new WNum(10, "0", fp);
-		pi = new WNum();
 		if(50 < fp){
 			pi = WNum.calcPI(fp);
 		}else{
@@ -687,16 +584,16 @@ public static ComplexNumber ToPhasor(ComplexNumber me)
 		}
 		// setTheta below both reduces the angle and sets mc_phasor, so mc_phasor stays false until
 		// then.
-		s = ComplexNumber.Magnitude(me);
-		y = ComplexNumber.theta(me, epsilon, q, fp, pi);
+		magnitude = ComplexNumber.Magnitude(me);
+		angle = ComplexNumber.theta(me, nn, ee, fp, pi);
 		work = new ComplexNumber();
-		work.Assign(s);
-		work.Imaginary = y;
+		work.Assign(magnitude);
+		work.Imaginary = angle;
 		work.mc_phasor = false;
 		ComplexNumber.setTheta(work);
-		e = work;
+		result = work;
 	}
-	return e;
+	return result;
 }
 /// <summary>
 /// Converts to orthogonal form as r*cos(theta) + r*sin(theta)i; a value already orthogonal is
@@ -704,63 +601,52 @@ public static ComplexNumber ToPhasor(ComplexNumber me)
 /// </summary>
 public static ComplexNumber ToOrthogonal(ComplexNumber me)
 {
-	ComplexNumber work=null;
+	ComplexNumber work;
 	int fp;
-	WNum q;
-	WNum epsilon=null;
-	q=null;
-	int fp2;
-	WNum tl;
-	ComplexNumber rs;
-	WNum cs=null;
-	tl=null;
-	WNum x,c;
-	WNum pi=null;
-	WNum m=null;
-	c=null;
-	x=null;
+	WNum ee;
+	WNum nn;
+	int f;
+	WNum cos;
+	ComplexNumber result;
+	WNum sin;
+	WNum magnitude,angle;
+	WNum pi;
 	work = new ComplexNumber(me);
 	if(!work.mc_phasor){
-		rs=work;
+		result=work;
 	}else{
 		fp = work.FractionDigits;
-		epsilon=null;
-		q=null;
 		if(0 != WNum.m_xor_fp){
-			fp2 = WNum.m_xor_fp;
+			f = WNum.m_xor_fp;
 		}else{
-			fp2 = work.FractionDigits;
+			f = work.FractionDigits;
 		}
 		if(null != (object)WNum.m_xor_nn){
-			epsilon = WNum.m_xor_nn;
+			nn = WNum.m_xor_nn;
 		}else{
-			epsilon = new WNum(10, "20", fp2);
+			nn = new WNum(10, "20", f);
 		}
 		if(null != (object)WNum.m_xor_ee){
-			q = WNum.m_xor_ee;
+			ee = WNum.m_xor_ee;
 		}else{
-			q = WNum.EPSILON(fp2, fp2);
+			ee = WNum.EPSILON(f, f);
 		}
-		m = new WNum(10, "0", fp);
-		tl = new WNum();
-		cs = new WNum();
-		pi = new WNum();
 		if(50 < fp){
 			pi = WNum.calcPI(fp);
 		}else{
 			pi = WNum.PI50(fp);
 		}
-		x = me;
-		c = me.Imaginary;
-		tl = WNum.calcCos(c, epsilon, q, fp, pi);
-		cs = WNum.calcSin(c, epsilon, q, fp, pi);
+		magnitude = me;
+		angle = me.Imaginary;
+		cos = WNum.calcCos(angle, nn, ee, fp, pi);
+		sin = WNum.calcSin(angle, nn, ee, fp, pi);
 		work = new ComplexNumber();
-		work.Assign(tl * x);
-		work.Imaginary = cs * x;
+		work.Assign(cos * magnitude);
+		work.Imaginary = sin * magnitude;
 		work.mc_phasor = false;
-		rs = work;
+		result = work;
 	}
-	return rs;
+	return result;
 }
 	}
 }
