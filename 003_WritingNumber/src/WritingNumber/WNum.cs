@@ -581,7 +581,7 @@ namespace WritingNumber
             while (hn > zero)
             {
                 hn = opr_div(hn, two, xw3);
-                bit.Assign(new WNum(xw3));
+                bit.Assign(xw3);
                 if (bit == one)
                 {
                     yw = opr_mul(yw, tmp);
@@ -828,7 +828,7 @@ namespace WritingNumber
                 while (ten <= tmp)
                 {
                     opr_div(tmp, r4, r2);
-                    r3.Assign(new WNum(r2));
+                    r3.Assign(r2);
 
                     wc = wnum2char(r3);
                     work = work + wc;
@@ -1381,7 +1381,7 @@ namespace WritingNumber
         }
 
         //"数値(基数)"形式の文字列から生成
-        public WNum(string str, int fp, bool bbb)
+        public WNum(string str, int fp, bool keepWrittenDigits)
         {
             WNum init = null;
             string mantissa, baseText;
@@ -1410,7 +1410,7 @@ namespace WritingNumber
             }
             baseText = str.Substring(open + 1, close - open - 1);
             int.TryParse(baseText, out Base);
-            if (bbb && fp < mantissa.Length - dot - 1)
+            if (keepWrittenDigits && fp < mantissa.Length - dot - 1)
             {
                 fp = mantissa.Length - dot - 1;
             }
@@ -1914,11 +1914,11 @@ namespace WritingNumber
             outDenB = new WNum();
 
             fa = fractional(a1, outNumA, outDenA, false);
-            numA.Assign(new WNum(outNumA));
-            denA.Assign(new WNum(outDenA));
+            numA.Assign(outNumA);
+            denA.Assign(outDenA);
             fb = fractional(a2, outNumB, outDenB, false);
-            numB.Assign(new WNum(outNumB));
-            denB.Assign(new WNum(outDenB));
+            numB.Assign(outNumB);
+            denB.Assign(outDenB);
 
             if (!fa && !fb)
             {
@@ -2004,11 +2004,11 @@ namespace WritingNumber
             outDenB = new WNum();
 
             fa = fractional(a1, outNumA, outDenA, false);
-            numA.Assign(new WNum(outNumA));
-            denA.Assign(new WNum(outDenA));
+            numA.Assign(outNumA);
+            denA.Assign(outDenA);
             fb = fractional(a2, outNumB, outDenB, false);
-            numB.Assign(new WNum(outNumB));
-            denB.Assign(new WNum(outDenB));
+            numB.Assign(outNumB);
+            denB.Assign(outDenB);
 
             if (!fa && !fb)
             {
@@ -2100,11 +2100,11 @@ namespace WritingNumber
                 outDenB = new WNum();
 
                 fa = fractional(a1, outNumA, outDenA, false);
-                numA.Assign(new WNum(outNumA));
-                denA.Assign(new WNum(outDenA));
+                numA.Assign(outNumA);
+                denA.Assign(outDenA);
                 fb = fractional(a2, outNumB, outDenB, false);
-                numB.Assign(new WNum(outNumB));
-                denB.Assign(new WNum(outDenB));
+                numB.Assign(outNumB);
+                denB.Assign(outDenB);
 
                 if (!fa && !fb)
                 {
@@ -2180,7 +2180,7 @@ namespace WritingNumber
             }
             a1 = cardinal(a1, 10);
             a2 = cardinal(a2, 10);
-            zero = new WNum(0, "0", a1.FractionDigits);
+            zero = new WNum(10, "0", a1.FractionDigits);
 
             if (a2 == zero)
             {
@@ -2199,16 +2199,16 @@ namespace WritingNumber
                 outDenB = new WNum();
 
                 fa = fractional(a1, outNumA, outDenA, false);
-                numA.Assign(new WNum(outNumA));
-                denA.Assign(new WNum(outDenA));
+                numA.Assign(outNumA);
+                denA.Assign(outDenA);
                 fb = fractional(a2, outNumB, outDenB, false);
-                numB.Assign(new WNum(outNumB));
-                denB.Assign(new WNum(outDenB));
+                numB.Assign(outNumB);
+                denB.Assign(outDenB);
 
                 if (!fa && !fb)
                 {
                     opr_div(a1, a2, rem);
-                    res.Assign(new WNum(rem));
+                    res.Assign(rem);
                     ret = cardinal(res, n);
                 }
                 else
@@ -2421,8 +2421,8 @@ namespace WritingNumber
                 outNum = new WNum();
                 outDen = new WNum();
                 fractional(a2, outNum, outDen, true);
-                num.Assign(new WNum(outNum));
-                den.Assign(new WNum(outDen));
+                num.Assign(outNum);
+                den.Assign(outDen);
 
                 pw = power(a1, num);
                 if (pw > zero)
@@ -2917,9 +2917,9 @@ namespace WritingNumber
 
             n = new WNum(a);
             yw2 = new WNum();
-            yw2.Assign(new WNum(b));
+            yw2.Assign(b);
             yw3 = new WNum();
-            yw3.Assign(new WNum(c));
+            yw3.Assign(c);
             q_int = getInteger(n);
             q_dec = getDecimal(n);
             ten = new WNum(n.Base, "10", n.FractionDigits);
@@ -2998,7 +2998,7 @@ namespace WritingNumber
                     t_qint = opr_div(yw2, gcd_ret, rem1);
                     t_zeropd = opr_div(yw3, gcd_ret, rem2);
 
-                    if (Abs(new WNum(rem1)) == zero && Abs(new WNum(rem2)) == zero)
+                    if (Abs(rem1) == zero && Abs(rem2) == zero)
                     {
                         yw2 = t_qint;
                         yw3 = t_zeropd;
@@ -3237,35 +3237,35 @@ namespace WritingNumber
         /// </summary>
         public static WNum calcPI2(WNum x, WNum n, WNum eps, int fp)
         {
-            WNum ret, xw1, xn, xe, tmp, tmp1, tmp2, zu, pi, ee, w, w1, w2;
-            int absx;
+            WNum ret, xw1, xn, xe, tmp, tmp1, tmp2, hundred, tenThousand, one, ten, w1, w2;
+            int nb;
 
             fp = fp + 6;
 
-            absx = x.Base;
+            nb = x.Base;
 
             xw1 = cardinal(x, 10);
             xn = cardinal(n, 10);
             xe = cardinal(eps, 10);
 
-            w = new WNum(10, "10", fp);
-            pi = new WNum(10, "10000", fp);
-            ee = new WNum(10, "1", fp);
-            zu = new WNum(10, "100", fp);
-            tmp2 = calcLog(w, xn, xe, fp) / pi;
+            ten = new WNum(10, "10", fp);
+            tenThousand = new WNum(10, "10000", fp);
+            one = new WNum(10, "1", fp);
+            hundred = new WNum(10, "100", fp);
+            tmp2 = calcLog(ten, xn, xe, fp) / tenThousand;
 
             tmp = new WNum(10, "0", fp);
 
-            for (tmp1 = -xw1; tmp1 <= xw1; tmp1 = tmp1 + ee)
+            for (tmp1 = -xw1; tmp1 <= xw1; tmp1 = tmp1 + one)
             {
-                w1 = tmp1 / zu;
+                w1 = tmp1 / hundred;
                 w1 = w1 * w1;
-                w2 = w ^ w1;
-                tmp = tmp + ee / w2;
+                w2 = ten ^ w1;
+                tmp = tmp + one / w2;
             }
             tmp = tmp * tmp * tmp2;
 
-            ret = cardinal(tmp, absx);
+            ret = cardinal(tmp, nb);
             ret.FractionDigits = ret.FractionDigits - 6;
             normalization(ret);
 
@@ -3308,19 +3308,19 @@ namespace WritingNumber
         /// </summary>
         public static WNum calcEuler(WNum n, WNum eps, int fp)
         {
-            WNum ret, xw2, xe, tmp, tmp1, tmp2, tmp3, ans, xw, pi;
+            WNum ret, xw2, xe, tmp, one, tmp2, tmp3, ans, xw, k;
 
             xw2 = cardinal(n, 10);
             xe = cardinal(eps, 10);
 
             tmp = new WNum(10, "0", fp);
-            tmp1 = new WNum(10, "1", fp);
-            pi = new WNum(10, "1", fp);
+            one = new WNum(10, "1", fp);
+            k = new WNum(10, "1", fp);
 
-            for (; ; pi = pi + tmp1)
+            for (; ; k = k + one)
             {
-                tmp2 = tmp1 / pi;
-                tmp3 = (pi + tmp1) / pi;
+                tmp2 = one / k;
+                tmp3 = (k + one) / k;
 
                 xw = calcLog(tmp3, xw2, xe, fp);
                 ans = tmp2 - xw;
@@ -3350,19 +3350,17 @@ namespace WritingNumber
         /// </summary>
         public static WNum calcStirling(WNum x, WNum n, WNum eps, int fp, WNum pi, WNum ne)
         {
-            WNum ret, res, half, one, two, five, x10WNum, x12WNum, a, b, c, d, e;
+            WNum ret, res, half, one, two, five, ten, twelve, a, b, c, d, e;
 
             res = cardinal(x, 10);
-            cardinal(n, 10);
-            cardinal(eps, 10);
             pi = cardinal(pi, 10);
             ne = cardinal(ne, 10);
             half = new WNum(10, "0.5", fp);
             one = new WNum(10, "1", fp);
             two = new WNum(10, "2", fp);
             five = new WNum(10, "5", fp);
-            x10WNum = new WNum(10, "10", fp);
-            x12WNum = new WNum(10, "12", fp);
+            ten = new WNum(10, "10", fp);
+            twelve = new WNum(10, "12", fp);
             a = res;
             b = new WNum(10, "1", fp);
 
@@ -3378,7 +3376,7 @@ namespace WritingNumber
 
             d = two * pi / a ^ half;
 
-            e = one / ne * (a + one / (x12WNum * a - one / (x10WNum * a))) ^ a;
+            e = one / ne * (a + one / (twelve * a - one / (ten * a))) ^ a;
 
             c = b * d * e;
 
@@ -3545,7 +3543,7 @@ namespace WritingNumber
         public static bool isPrime(WNum x)
         {
             WNum xw, zero, one, two, three, r5, r7, r11, r13, r17, r19, r23, r29, r30, rem, hundredth, half, root, limit, d;
-            bool[] flay;
+            bool[] sieve;
             int lim, next, step, k;
 
             xw = cardinal(x, 10);
@@ -3611,7 +3609,7 @@ namespace WritingNumber
             lim = int.Parse(limit.m_str);
             // Index k/2 stands for the odd number k. Each tested divisor d marks its odd
             // multiples, and next skips over marked numbers.
-            flay = new bool[lim / 2 + 1];
+            sieve = new bool[lim / 2 + 1];
 
             next = int.Parse(d.m_str);
             while (d <= limit)
@@ -3626,11 +3624,11 @@ namespace WritingNumber
                 {
                     if (k / 2 <= lim / 2)
                     {
-                        flay[k / 2] = true;
+                        sieve[k / 2] = true;
                     }
                 }
 
-                while (next / 2 <= lim / 2 && flay[next / 2])
+                while (next / 2 <= lim / 2 && sieve[next / 2])
                 {
                     next = next + 2;
                 }
@@ -3810,7 +3808,7 @@ namespace WritingNumber
         public static bool isPrime4(WNum x)
         {
             WNum xw1, zero, one, two, three, hundredth, half, root, limit, d;
-            bool[] flay;
+            bool[] sieve;
             int lim, next, step, k;
 
             xw1 = cardinal(x, 10);
@@ -3852,7 +3850,7 @@ namespace WritingNumber
             }
 
             lim = int.Parse(limit.m_str);
-            flay = new bool[lim / 2 + 1];
+            sieve = new bool[lim / 2 + 1];
 
             next = int.Parse(d.m_str);
             while (d <= limit)
@@ -3867,11 +3865,11 @@ namespace WritingNumber
                 {
                     if (k / 2 <= lim / 2)
                     {
-                        flay[k / 2] = true;
+                        sieve[k / 2] = true;
                     }
                 }
 
-                while (next / 2 <= lim / 2 && flay[next / 2])
+                while (next / 2 <= lim / 2 && sieve[next / 2])
                 {
                     next = next + 2;
                 }
@@ -3981,7 +3979,7 @@ namespace WritingNumber
         public static bool Decomposition(WNum x, WNum p, WNum q)
         {
             WNum x1, zero, one, two, three, hundredth, half, root, limit, d;
-            bool[] flay;
+            bool[] sieve;
             int lim, next, step, k;
 
             x1 = cardinal(x, 10);
@@ -4030,7 +4028,7 @@ namespace WritingNumber
 
             //Eratosthenesの篩
             lim = int.Parse(limit.m_str);
-            flay = new bool[lim / 2 + 1];
+            sieve = new bool[lim / 2 + 1];
 
             next = int.Parse(d.m_str);
             while (d <= limit)
@@ -4047,11 +4045,11 @@ namespace WritingNumber
                 {
                     if (k / 2 <= lim / 2)
                     {
-                        flay[k / 2] = true;
+                        sieve[k / 2] = true;
                     }
                 }
 
-                while (next / 2 <= lim / 2 && flay[next / 2])
+                while (next / 2 <= lim / 2 && sieve[next / 2])
                 {
                     next = next + 2;
                 }
@@ -4461,7 +4459,7 @@ namespace WritingNumber
         public static WNum calcLog(WNum x, WNum n, WNum eps, int fp)
         {
             WNum ret, zero, one, two, xw1, xn, xe, w, pd, muh, sgn, neg, pw, term, e, pp, p3p, y;
-            bool popper;
+            bool inverted;
 
             fp = fp + 6;
 
@@ -4473,7 +4471,7 @@ namespace WritingNumber
             xn = cardinal(n, 10);
             xe = cardinal(eps, 10);
 
-            popper = false;
+            inverted = false;
 
             if (xw1 == one)
             {
@@ -4527,7 +4525,7 @@ namespace WritingNumber
                 {
                     y = one / p3p - one + xe;
 
-                    popper = true;
+                    inverted = true;
                 }
 
                 sgn = -one;
@@ -4546,7 +4544,7 @@ namespace WritingNumber
                         break;
                     }
                 }
-                if (popper)
+                if (inverted)
                 {
                     w = -w;
                 }
@@ -4568,7 +4566,7 @@ namespace WritingNumber
         public static WNum calcLog2(WNum x, WNum n, WNum eps, int fp)
         {
             WNum ret, zero, one, two, xw1, xe, w, pd, muh, sgn, neg, pw, term;
-            bool popper;
+            bool inverted;
 
             fp = fp + 6;
 
@@ -4579,7 +4577,7 @@ namespace WritingNumber
             xw1 = cardinal(x, 10);
             xe = cardinal(eps, 10);
 
-            popper = false;
+            inverted = false;
 
             if (xw1 == one)
             {
@@ -4598,7 +4596,7 @@ namespace WritingNumber
                 else
                 {
                     muh = one / xw1 - one + xe;
-                    popper = true;
+                    inverted = true;
                 }
 
                 sgn = -one;
@@ -4617,7 +4615,7 @@ namespace WritingNumber
                         break;
                     }
                 }
-                if (popper)
+                if (inverted)
                 {
                     w = -w;
                 }
@@ -4638,7 +4636,7 @@ namespace WritingNumber
         public static WNum calcLog3(WNum x, WNum n, WNum eps, int fp)
         {
             WNum ret, zero, one, two, xw1, xe, u, pw, den, u2, sum, term;
-            bool fla;
+            bool inverted;
 
             fp = fp + 6;
 
@@ -4649,7 +4647,7 @@ namespace WritingNumber
             xw1 = cardinal(x, 10);
             xe = EPSILON(fp, fp);
 
-            fla = false;
+            inverted = false;
 
             if (xw1 <= zero)
             {
@@ -4660,7 +4658,7 @@ namespace WritingNumber
                 if (xw1 < one)
                 {
                     xw1 = one / xw1;
-                    fla = true;
+                    inverted = true;
                 }
 
                 //ln(x) = 2 * sum(u^(2k+1)/(2k+1)), u = (x-1)/(x+1)
@@ -4683,7 +4681,7 @@ namespace WritingNumber
                     }
                 }
 
-                if (fla)
+                if (inverted)
                 {
                     sum = -sum;
                 }
@@ -5234,9 +5232,9 @@ namespace WritingNumber
         /// </summary>
         public static WNum calcAsinh(WNum x, WNum n, WNum eps, int fp, WNum pi)
         {
-            WNum ret, tmp, tmp1, one, r1, two, yet, one_half;
+            WNum ret, tmp, tmp1, one, r1, two, zero, one_half;
 
-            yet = new WNum(10, "0", fp);
+            zero = new WNum(10, "0", fp);
             one = new WNum(10, "1", fp);
             two = new WNum(10, "2", fp);
             one_half = new WNum(10, "0.5", fp);
@@ -5248,7 +5246,7 @@ namespace WritingNumber
 
             tmp = power(r1, two) + one;
 
-            if (r1 < yet)
+            if (r1 < zero)
             {
                 tmp1 = tmp ^ one_half;
                 tmp1 = tmp1 - r1;
