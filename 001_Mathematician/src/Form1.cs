@@ -796,37 +796,36 @@ namespace Mathematician
         /// </summary>
         private void Button15_Click(object sender, EventArgs e)
         {
-            var z1 = new WNum(10, "0", fp);
-            var o1 = new WNum(10, "1", fp);
-            var t1 = new WNum(10, "2", fp);
-            var tr1 = new WNum(10, "3", fp);
-            var tn1 = new WNum(10, "10", fp);
-            var hd1 = new WNum(10, "100", fp);
-            var m1 = new WNum(10, "1000000", fp);
-            var ttr1 = new WNum(10, "0", fp);
-            var tttr1 = new WNum(10, "0", fp);
-            var ts1 = new WNum(10, "0", fp);
-            var sn1 = new WNum(10, "30", fp);
-            var ee1 = new WNum(10, "18", fp);
-            var hte1 = new WNum(10, "180", fp);
-            var hx1 = new WNum(10, "180", fp);
-            var tr2 = new WNum(10, "3", fp);
-            var t2 = new WNum(10, "100000", fp);
-            var sn2 = new WNum(10, "0", fp);
-            var ee2 = new WNum(10, "0", fp);
-            var hte2 = new WNum(10, "0", fp);
-            var hx2 = new WNum(10, "0", fp);
-            var x_ttr1 = new WNum(10, "0", fp);
-            var y_ttr1 = new WNum(10, "0", fp);
-            var tta1 = new WNum(10, "0", fp);
-            var x_tta1 = new WNum(10, "0", fp);
+            var zero = new WNum(10, "0", fp);
+            var one = new WNum(10, "1", fp);
+            var two = new WNum(10, "2", fp);
+            var ten = new WNum(10, "10", fp);
+            var hundred = new WNum(10, "100", fp);
+            var million = new WNum(10, "1000000", fp);
+            var degree = new WNum(10, "0", fp);
+            var angleStep = new WNum(10, "0", fp);
+            var angleLimit = new WNum(10, "0", fp);
+            var xLimit = new WNum(10, "30", fp);
+            var eighteen = new WNum(10, "18", fp);
+            var hundredEighty = new WNum(10, "180", fp);
+            var xStep = new WNum(10, "180", fp);
+            var primeFrom = new WNum(10, "3", fp);
+            var primeTo = new WNum(10, "100000", fp);
+            var degStep = new WNum(10, "0", fp);
+            var degCount = new WNum(10, "0", fp);
+            var xStepGiven = new WNum(10, "0", fp);
+            var xLimitGiven = new WNum(10, "0", fp);
+            var inverse = new WNum(10, "0", fp);
+            var y = new WNum(10, "0", fp);
+            var x = new WNum(10, "0", fp);
+            var k = new WNum(10, "0", fp);
             // The Maclaurin term count for the table functions comes from the last Compute and is
             // not reparsed from TextBox5 here.
-            var t_tta1 = new WNum(10, string.Format("{0}", Mac), fp);
-            if (t_tta1 < z1)
+            var terms = new WNum(10, string.Format("{0}", Mac), fp);
+            if (terms < zero)
             {
-                t_tta1 = -t_tta1;
-                TextBox5.Text = t_tta1.m_str;
+                terms = -terms;
+                TextBox5.Text = terms.m_str;
             }
 
             var epsilon = WNum.EPSILON(fp, fp);
@@ -881,43 +880,43 @@ namespace Mathematician
             // If either input is zero, both tables use defaults: degrees 0..180 in 10-degree
             // steps, and X 0..30 in steps of 1. Otherwise lh is the step and rh is the multiplier
             // or bound.
-            if (lh == z1 | rh == z1)
+            if (lh == zero | rh == zero)
             {
-                sn2 = tn1;
-                ee2 = ee1;
-                hte2 = o1;
-                hx2 = sn1;
+                degStep = ten;
+                degCount = eighteen;
+                xStepGiven = one;
+                xLimitGiven = xLimit;
             }
             else
             {
-                sn2 = lh;
-                ee2 = rh;
-                hte2 = lh;
-                hx2 = rh;
+                degStep = lh;
+                degCount = rh;
+                xStepGiven = lh;
+                xLimitGiven = rh;
 
             }
 
 
-            if (!(lh == z1))
-                t2 = lh;
-            if (!(rh == z1))
+            if (!(lh == zero))
+                primeTo = lh;
+            if (!(rh == zero))
             {
-                tr2 = rh;
+                primeFrom = rh;
                 // An even lower bound is moved to the next odd number so the step-by-2 prime loop
                 // tests odd candidates; 2 itself is written separately.
-                if (tr2 % t1 == z1)
-                    tr2 += o1;
+                if (primeFrom % two == zero)
+                    primeFrom += one;
             }
 
 
-            // ttr1 is one degree in radians (pi/180), tttr1 is the step in radians, and ts1 is the
-            // upper limit. For example, the defaults give a step of 10 degrees and a limit of
-            // 10*18 = 180 degrees.
-            ttr1 = pi / hte1;
-            tttr1 = ttr1 * sn2;
-            ts1 = tttr1 * ee2;
-            hx1 = hte2;
-            sn1 = hx2;
+            // degree is one degree in radians (pi/180), angleStep is the step in radians, and
+            // angleLimit is the upper limit. For example, the defaults give a step of 10 degrees and
+            // a limit of 10*18 = 180 degrees.
+            degree = pi / hundredEighty;
+            angleStep = degree * degStep;
+            angleLimit = angleStep * degCount;
+            xStep = xStepGiven;
+            xLimit = xLimitGiven;
 
 
 
@@ -934,12 +933,12 @@ namespace Mathematician
                 // missing.
                 tc = "..\\\\..\\\\..\\\\ExpTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -955,17 +954,17 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                // up is true when the step is non-negative (hx1 >= 0), so the loop climbs to sn1;
-                // with a negative step it descends instead. A zero step never advances, but lh = 0
-                // falls back to a step of 1 above.
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                // up is true when the step is non-negative (xStep >= 0), so the loop climbs to
+                // xLimit; with a negative step it descends instead. A zero step never advances, but
+                // lh = 0 falls back to a step of 1 above.
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcExp(tta1, t_tta1, epsilon, fp);
-                    x_ttr1 = WNum.calcLog(y_ttr1, t_tta1, epsilon, fp);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcExp(x, terms, epsilon, fp);
+                    inverse = WNum.calcLog(y, terms, epsilon, fp);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -977,14 +976,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcExp(tta1, t_tta1, epsilon, fp);
-                    x_ttr1 = WNum.calcLog(y_ttr1, t_tta1, epsilon, fp);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcExp(x, terms, epsilon, fp);
+                    inverse = WNum.calcLog(y, terms, epsilon, fp);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1009,12 +1008,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\SinTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1031,17 +1030,17 @@ namespace Mathematician
                 TextBox6.Text = td;
                 Refresh();
 
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcSin(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsin(y_ttr1, t_tta1, epsilon, fp, pi);
-                    // Angles are stored in radians and divided back by ttr1 so the file lists
+                    y = WNum.calcSin(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsin(y, terms, epsilon, fp, pi);
+                    // Angles are stored in radians and divided back by degree so the file lists
                     // degrees; the inverse result is converted the same way, making the round trip
                     // visible as DEG : f : af.
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1053,14 +1052,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcSin(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsin(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcSin(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsin(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1085,12 +1084,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\CosTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1107,14 +1106,14 @@ namespace Mathematician
                 TextBox6.Text = td;
                 Refresh();
 
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCos(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcos(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCos(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcos(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1126,14 +1125,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCos(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcos(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCos(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcos(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1158,12 +1157,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\TanTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1179,14 +1178,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcTan(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAtan(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcTan(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAtan(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1198,14 +1197,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcTan(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAtan(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcTan(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAtan(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1230,12 +1229,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\SinhTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1254,14 +1253,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcSinh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsinh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcSinh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsinh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1276,14 +1275,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcSinh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsinh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcSinh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsinh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1310,12 +1309,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\CoshTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1334,14 +1333,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCosh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcosh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCosh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcosh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1356,14 +1355,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCosh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcosh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCosh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcosh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1390,12 +1389,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\TanhTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1413,14 +1412,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcTanh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAtanh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcTanh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAtanh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1434,14 +1433,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcTanh(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAtanh(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcTanh(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAtanh(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1468,12 +1467,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\CscTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1491,14 +1490,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCsc(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcsc(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCsc(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcsc(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1513,14 +1512,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCsc(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcsc(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCsc(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcsc(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1547,12 +1546,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\SecTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1570,14 +1569,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcSec(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsec(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcSec(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsec(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1591,14 +1590,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcSec(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsec(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcSec(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsec(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1626,12 +1625,12 @@ namespace Mathematician
 
                 tc = "..\\\\..\\\\..\\\\CotTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(sn2);
+                td = WNum.strE(degStep);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(ee2);
+                td = WNum.strE(degCount);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1649,14 +1648,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCot(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcot(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCot(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcot(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1670,14 +1669,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = tttr1 >= tttr1 - tttr1;
-                for (x_tta1 = z1; up ? (x_tta1 <= ts1) : (x_tta1 >= ts1); x_tta1 += tttr1)
+                up = angleStep >= angleStep - angleStep;
+                for (k = zero; up ? (k <= angleLimit) : (k >= angleLimit); k += angleStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCot(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcot(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1 / ttr1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1 / ttr1);
+                    y = WNum.calcCot(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcot(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x / degree) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse / degree);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1703,12 +1702,12 @@ namespace Mathematician
                 Refresh();
                 tc = "..\\\\..\\\\..\\\\CschTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1726,14 +1725,14 @@ namespace Mathematician
                 TextBox6.Text = td;
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCsch(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcsch(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCsch(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcsch(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1745,14 +1744,14 @@ namespace Mathematician
 
                 TextBox6.Text = td;
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCsch(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcsch(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCsch(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcsch(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1778,12 +1777,12 @@ namespace Mathematician
 
                 tc = "..\\\\..\\\\..\\\\SechTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1801,14 +1800,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcSech(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsech(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcSech(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsech(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1821,14 +1820,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcSech(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAsech(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcSech(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAsech(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1856,12 +1855,12 @@ namespace Mathematician
 
                 tc = "..\\\\..\\\\..\\\\CothTbl.txt";
                 var TW = new IO.StreamWriter(tc);
-                td = WNum.strE(hte2);
+                td = WNum.strE(xStepGiven);
                 TW.WriteLine(td);
 
                 TextBox1.Text = td;
 
-                td = WNum.strE(hx2);
+                td = WNum.strE(xLimitGiven);
                 TW.WriteLine(td);
 
                 TextBox2.Text = td;
@@ -1880,14 +1879,14 @@ namespace Mathematician
 
                 Refresh();
 
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = x_tta1;
+                    x = k;
 
-                    y_ttr1 = WNum.calcCoth(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcoth(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCoth(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcoth(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1901,14 +1900,14 @@ namespace Mathematician
                 TextBox6.Text = td;
 
                 Refresh();
-                up = hx1 >= hx1 - hx1;
-                for (x_tta1 = z1; up ? (x_tta1 <= sn1) : (x_tta1 >= sn1); x_tta1 += hx1)
+                up = xStep >= xStep - xStep;
+                for (k = zero; up ? (k <= xLimit) : (k >= xLimit); k += xStep)
                 {
-                    tta1 = -x_tta1;
+                    x = -k;
 
-                    y_ttr1 = WNum.calcCoth(tta1, t_tta1, epsilon, fp, pi);
-                    x_ttr1 = WNum.calcAcoth(y_ttr1, t_tta1, epsilon, fp, pi);
-                    td = WNum.strE(tta1) + " : " + WNum.strE(y_ttr1) + " : " + WNum.strE(x_ttr1);
+                    y = WNum.calcCoth(x, terms, epsilon, fp, pi);
+                    inverse = WNum.calcAcoth(y, terms, epsilon, fp, pi);
+                    td = WNum.strE(x) + " : " + WNum.strE(y) + " : " + WNum.strE(inverse);
                     TW.WriteLine(td);
 
                     TextBox6.Text = td;
@@ -1939,12 +1938,12 @@ namespace Mathematician
                 var TW = new IO.StreamWriter(tc);
                 // The upper bound goes into a header line for reference only; verification skips
                 // lines that start with '#'.
-                td = WNum.ToText(t2);
+                td = WNum.ToText(primeTo);
                 TW.WriteLine("#MAXNUM : " + td);
 
                 TextBox1.Text = td;
 
-                td = WNum.ToText(tr2);
+                td = WNum.ToText(primeFrom);
                 TextBox2.Text = td;
 
                 td = "#PrimeNumber";
@@ -1956,9 +1955,9 @@ namespace Mathematician
 
                 // 2 is written explicitly only when the range starts at or below 100, because the
                 // odd-only loop would never reach it.
-                if (tr2 <= hd1)
+                if (primeFrom <= hundred)
                 {
-                    td = WNum.ToText(t1);
+                    td = WNum.ToText(two);
                     // The radix suffix "(10)" is removed so each line holds the bare decimal
                     // number that the comparison with PrmData.txt expects.
                     i = td.IndexOf("(10)");
@@ -1971,14 +1970,14 @@ namespace Mathematician
                     Refresh();
                 }
 
-                up = t1 >= t1 - t1;
-                // Walks only odd candidates from tr2 up to t2 in steps of t1 (2); this is why tr2
-                // is bumped to odd earlier, since an even start would test only even numbers.
-                for (x_tta1 = tr2; up ? (x_tta1 <= t2) : (x_tta1 >= t2); x_tta1 += t1)
+                up = two >= two - two;
+                // Walks only odd candidates from primeFrom up to primeTo in steps of two; this is why
+                // primeFrom is bumped to odd earlier, since an even start would test only even numbers.
+                for (k = primeFrom; up ? (k <= primeTo) : (k >= primeTo); k += two)
                 {
-                    if (WNum.isPrime(x_tta1))
+                    if (WNum.isPrime(k))
                     {
-                        td = WNum.ToText(x_tta1);
+                        td = WNum.ToText(k);
                         i = td.IndexOf("(10)");
                         if (0 < i)
                             td = td.Remove(i);
@@ -2002,7 +2001,7 @@ namespace Mathematician
                 // A run starting at or below 100 replaces PrmTbl.txt outright; a higher start is
                 // taken as a continuation and appended, so runs must go in ascending order or the
                 // file falls out of order.
-                if (tr2 <= hd1)
+                if (primeFrom <= hundred)
                     IO.File.Copy(tc, tf, true);
                 else
                 {
@@ -2023,8 +2022,8 @@ namespace Mathematician
                 var FC2 = new IO.StreamReader("..\\\\..\\\\..\\\\PrmData.txt");
                 var FC1 = new IO.StreamReader(tc);
                 // Verification compares PrmTbl.txt line by line with PrmData.txt, skipping lines
-                // that begin with '#'. It stops at the first value of at least m1 (1000000), so
-                // only primes below that are checked. PrmData.txt must list the same primes in the
+                // that begin with '#'. It stops at the first value of at least a million, so only
+                // primes below that are checked. PrmData.txt must list the same primes in the
                 // same order and format.
                 while (0 < FC1.Peek())
                 {
@@ -2036,9 +2035,9 @@ namespace Mathematician
                     }
                     else
                     {
-                        // The first number at or above m1 ends the check as passed, so later lines
-                        // are never compared.
-                        if (m1 <= new WNum(10, td1, fp))
+                        // The first number at or above a million ends the check as passed, so later
+                        // lines are never compared.
+                        if (million <= new WNum(10, td1, fp))
                             break;
                         td2 = FC2.ReadLine();
                         // Ordinal text comparison: a line that differs only by a suffix or spacing
