@@ -1,9 +1,7 @@
 using System;
 using System.Windows.Forms;
 using IO = System.IO;
-using Math = System.Math;
 using WritingNumber;
-using Microsoft.VisualBasic.CompilerServices;
 namespace Mathematician
 {
     public partial class Form1 : Form
@@ -2030,10 +2028,7 @@ namespace Mathematician
                     td1 = FC1.ReadLine();
                     // An empty line has no first character, so td1[0] throws here; the table never
                     // writes empty lines.
-                    if (Operators.CompareString(Conversions.ToString(td1[0]), "#", false) == 0)
-                    {
-                    }
-                    else
+                    if (td1[0] != '#')
                     {
                         // The first number at or above a million ends the check as passed, so later
                         // lines are never compared.
@@ -2042,7 +2037,7 @@ namespace Mathematician
                         td2 = FC2.ReadLine();
                         // Ordinal text comparison: a line that differs only by a suffix or spacing
                         // counts as a mismatch, which is why "(10)" is stripped before writing.
-                        if (Operators.CompareString(td1, td2, false) != 0)
+                        if (td1 != td2)
                         {
                             tb = false;
                             break;
