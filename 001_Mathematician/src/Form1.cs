@@ -90,7 +90,7 @@ namespace Mathematician
         /// PI(πの値を tbx に代入)
         /// </summary>
         /// <param name="tbx">πを表示するテキストボックス</param>
-        private void SetPI(ref TextBox tbx)
+        private void SetPI(TextBox tbx)
         {
             // 計算用ボタンを押せなくする
             Button1.Enabled = false;
@@ -497,11 +497,7 @@ namespace Mathematician
         /// </summary>
         private void Button2_Click(object sender, EventArgs e)
         {
-            // The box is passed by ref so SetPI can write into it; the field is reassigned
-            // afterwards.
-            TextBox tbx = TextBox1;
-            SetPI(ref tbx);
-            TextBox1 = tbx;
+            SetPI(TextBox1);
         }
 
         /// <summary>
@@ -509,9 +505,7 @@ namespace Mathematician
         /// </summary>
         private void Button3_Click(object sender, EventArgs e)
         {
-            TextBox tbx = TextBox2;
-            SetPI(ref tbx);
-            TextBox2 = tbx;
+            SetPI(TextBox2);
         }
 
         /// <summary>
